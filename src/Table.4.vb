@@ -146,7 +146,7 @@ Partial Public Class Table
         ContractMade(Who) = True
     End Sub
     Private Sub GetAndDisplayNCH()
-        ' Counts are kept in the order player, West, North, East. card_click reads NCH(0) to find
+        ' Counts are kept in the order player, West, North, East. GetCard_Click reads NCH(0) to find
         ' the last card.
         For i = 0 To 3
             NCH(i) = 0
@@ -170,7 +170,7 @@ Partial Public Class Table
     End Sub
     Private Function CheckValiditySet() As Boolean
         Dim b As Boolean = False
-        ' The chosen cards are the player's cards that card_click raised to Top = 500.
+        ' The chosen cards are the player's cards that GetCard_Click raised to Top = 500.
         FCardP = 0 : SCardP = 0 : TCardP = 0
         Dim N As Integer = 0
         For i = 1 To 108
@@ -333,7 +333,7 @@ TheEnd:
         MainLoop()
     End Sub
 
-    Private Sub card_click(ByVal sender As Object, _
+    Private Sub GetCard_Click(ByVal sender As Object, _
                 ByVal e As System.Windows.Forms.MouseEventArgs)
         If GameStarted = False Then Exit Sub
         If HandWon = True Or GameWon = True Then Exit Sub

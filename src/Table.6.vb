@@ -64,7 +64,7 @@ Partial Public Class Table
             If Melds(7).Made And Melds(8).Made Then
                 ContractMade(0) = True
                 ' JustContracted stops the player laying off until the next turn, as checked in
-                ' label_click.
+                ' MeldLbl_Click.
                 JustContracted = True
             End If
         Else
@@ -77,7 +77,7 @@ Partial Public Class Table
         DelayMS = My.Settings.Speed
     End Sub
 
-    Private Sub label_click(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub MeldLbl_Click(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         If Turn(0) = False Then Exit Sub
         Dim SelectedMeld As Short = 0
         ' Each meld label carries its meld number in Tag.
