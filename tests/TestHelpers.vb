@@ -1,0 +1,95 @@
+Imports System.Reflection
+
+''' <summary>
+''' Starts the program's main form as the program does, answers its dialogs as a person would, and
+''' puts My.Settings back as each test found them.
+''' </summary>
+Public Class TableFixture
+    Implements IDisposable
+
+    Public ReadOnly Table As Table
+    Private ReadOnly Saved As New Dictionary(Of String, Object)
+    Private ReadOnly Answers As New Queue(Of String())
+    Private ReadOnly Clicker As New Timer With {.Interval = 50}
+    Public PassMayI As Boolean = True
+
+    Public Sub New()
+        For Each P As Configuration.SettingsProperty In My.MySettings.Default.Properties
+            Saved(P.Name) = My.MySettings.Default(P.Name)
+        Next
+        My.MySettings.Default.Speed = 50
+        My.MySettings.Default.Animation = False
+        My.MySettings.Default.Sound = False
+        My.MySettings.Default.Gamesaved = False
+        AddHandler Clicker.Tick, AddressOf ClickAnswer
+        Clicker.Start()
+        Dim App As New My.MyApplication
+        GetType(My.MyApplication).GetMethod("OnCreateMainForm", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(App, Nothing)
+        Table = CType(GetType(ApplicationServices.WindowsFormsApplicationBase).GetProperty("MainForm", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(App), Table)
+        Answer("Close")
+        Table.Show()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Queues the button text of the next dialog to answer, and text to type first.</summary>
+    Public Sub Answer(ByVal ButtonText As String, Optional ByVal Typed As String = Nothing)
+        Answers.Enqueue(New String() {ButtonText, Typed})
+    End Sub
+
+    Public ReadOnly Property Unanswered As Integer
+        Get
+            Return Answers.Count
+        End Get
+    End Property
+
+    Private Sub ClickAnswer(ByVal sender As Object, ByVal e As EventArgs)
+        If PassMayI AndAlso Table IsNot Nothing AndAlso Table.CmdPass.Visible Then Table.CmdPass.PerformClick()
+        If Answers.Count = 0 Then Return
+        For Each Dialog As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Dialog Is Table Then Continue For
+            For Each C As Control In AllControls(Dialog)
+                If TypeOf C Is Button AndAlso C.Text.Replace("&", "") = Answers.Peek()(0) Then
+                    Dim Typed As String = Answers.Dequeue()(1)
+                    If Typed IsNot Nothing Then AllControls(Dialog).OfType(Of TextBox)().First().Text = Typed
+                    CType(C, Button).PerformClick()
+                    Return
+                End If
+            Next
+        Next
+    End Sub
+
+    Private Shared Function AllControls(ByVal Parent As Control) As List(Of Control)
+        Dim Found As New List(Of Control)
+        For Each C As Control In Parent.Controls
+            Found.Add(C)
+            Found.AddRange(AllControls(C))
+        Next
+        Return Found
+    End Function
+
+    ''' <summary>Calls one of Table's own methods by name.</summary>
+    Public Function Run(ByVal Name As String, ParamArray Args() As Object) As Object
+        Return GetType(Table).GetMethod(Name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Table, Args)
+    End Function
+
+    ''' <summary>Reads or sets one of Table's own fields.</summary>
+    Public Property Field(ByVal Name As String) As Object
+        Get
+            Return GetType(Table).GetField(Name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Table)
+        End Get
+        Set(ByVal Value As Object)
+            GetType(Table).GetField(Name, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Table, Value)
+        End Set
+    End Property
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Clicker.Stop()
+        Field("AlreadyExited") = True
+        Table.Dispose()
+        For Each Pair In Saved
+            My.MySettings.Default(Pair.Key) = Pair.Value
+        Next
+        My.MySettings.Default.Save()
+    End Sub
+
+End Class
