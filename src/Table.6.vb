@@ -198,32 +198,32 @@ Partial Public Class Table
         If ContractMade(0) AndAlso CardTaken AndAlso Turn(0) Then
             If Melds(CInt(SelectedMeld)).MeldType = MeldTypes.aSet Then
                 If PlayingOff Then
-                    LayEmOffSetP(CInt(SelectedMeld)) : Exit Sub
+                    If LayEmOffSetP(CInt(SelectedMeld)) Then Exit Sub
                 End If
             End If
             If Melds(CInt(1)).MeldType = MeldTypes.Arun And CardTaken Then
                 If PlayingOff Then
-                    LayEmOffRunP(CInt(SelectedMeld)) : Exit Sub
+                    If LayEmOffRunP(CInt(SelectedMeld)) Then Exit Sub
                 End If
             End If
         End If
         PrintBotsLabel(WH.WHP, " you do not seem to have a card that will meld in this Meld.")
     End Sub
 
-    Private Sub LayEmOffSetP(Meld As Integer)
+    Private Function LayEmOffSetP(Meld As Integer) As Boolean
         For IX As Integer = 1 To 108
             ' The first card in the hand with the set's rank is laid off. Only one card moves per
             ' click.
             If Cards(IX).Pos = WH.WHP Then
                 If Cards(IX).Rank = Melds(Meld).Rank Then
                     AddOneToMeld(WH.WHP, CType(Meld, MeldsNum), IX)
-                    Exit Sub
+                    Return True
                 End If
             End If
         Next
-    End Sub
+    End Function
 
-    Private Sub LayEmOffRunP(Meld As Integer)
+    Private Function LayEmOffRunP(Meld As Integer) As Boolean
         For IX As Integer = 1 To 108
             If Cards(IX).Pos = WH.WHP Then
                 If Cards(IX).Suit = Melds(Meld).Suit Then
@@ -231,17 +231,17 @@ Partial Public Class Table
                     ' one end: BCRank + 1 or TCRank - 1. For example, with BCRank 5 and TCRank 9,
                     ' a 6 or an 8 fits.
                     If CInt(Cards(IX).Rank) = CInt(Melds(Meld).BCRank) + 1 Then
-                        AddOneToMeld(WH.WHP, CType(Meld, MeldsNum), IX) : Exit Sub
+                        AddOneToMeld(WH.WHP, CType(Meld, MeldsNum), IX) : Return True
                     End If
                     If CInt(Cards(IX).Rank) = CInt(Melds(Meld).TCRank) - 1 Then
                         AddOneToMeld(WH.WHP, CType(Meld, MeldsNum), IX)
                         AnyWinner(WH.WHP)
-                        Exit Sub
+                        Return True
                     End If
                 End If
             End If
         Next
-    End Sub
+    End Function
 
 #End Region
 

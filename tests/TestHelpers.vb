@@ -11,7 +11,12 @@ Public Class TableFixture
     Private ReadOnly Saved As New Dictionary(Of String, Object)
     Private ReadOnly Answers As New Queue(Of String())
     Private ReadOnly Clicker As New Timer With {.Interval = 50}
-    Public PassMayI As Boolean = True
+    ''' <summary>
+    ''' What the player answers when a discard is offered: "Pass", or "May I" (and Pass once May I is
+    ''' refused).
+    ''' </summary>
+    Public OnOffer As String = "Pass"
+    Private Offering As Boolean
 
     Public Sub New()
         For Each P As Configuration.SettingsProperty In My.MySettings.Default.Properties
@@ -43,7 +48,16 @@ Public Class TableFixture
     End Property
 
     Private Sub ClickAnswer(ByVal sender As Object, ByVal e As EventArgs)
-        If PassMayI AndAlso Table IsNot Nothing AndAlso Table.CmdPass.Visible Then Table.CmdPass.PerformClick()
+        ' A click is posted rather than made here, so a dialog that it opens does not hold up this
+        ' timer, which has to answer that dialog too.
+        If Not Offering AndAlso Table.CmdPass.Visible AndAlso OnOffer IsNot Nothing Then
+            Dim Choice As Button = If(OnOffer = "May I" AndAlso Table.CmdMayI.Visible, Table.CmdMayI, Table.CmdPass)
+            Offering = True
+            Table.BeginInvoke(Sub()
+                                  Choice.PerformClick()
+                                  Offering = False
+                              End Sub)
+        End If
         If Answers.Count = 0 Then Return
         For Each Dialog As Form In Application.OpenForms.Cast(Of Form).ToList()
             If Dialog Is Table Then Continue For
@@ -51,7 +65,7 @@ Public Class TableFixture
                 If TypeOf C Is Button AndAlso C.Text.Replace("&", "") = Answers.Peek()(0) Then
                     Dim Typed As String = Answers.Dequeue()(1)
                     If Typed IsNot Nothing Then AllControls(Dialog).OfType(Of TextBox)().First().Text = Typed
-                    CType(C, Button).PerformClick()
+                    Dialog.BeginInvoke(Sub() CType(C, Button).PerformClick())
                     Return
                 End If
             Next
@@ -66,6 +80,51 @@ Public Class TableFixture
         Next
         Return Found
     End Function
+
+    ''' <summary>Clicks a card or meld label as the mouse does, with the left or right button.</summary>
+    Public Shared Sub ClickOn(ByVal Target As Control, Optional ByVal Button As MouseButtons = MouseButtons.Left)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, {New MouseEventArgs(Button, 1, 5, 5, 0)})
+    End Sub
+
+    ''' <summary>Deals a new game with F2; the seats play until it is the player's turn.</summary>
+    Public Sub DealToPlayer()
+        Table.NewToolStripMenuItem.PerformClick()
+        Assert.True(Turn(0))
+    End Sub
+
+    ''' <summary>The cards of a seat's hand, by index.</summary>
+    Public Shared Function Hand(Optional ByVal Seat As WH = WH.WHP) As List(Of Integer)
+        Return Enumerable.Range(1, 108).Where(Function(I) Cards(I).Pos = Seat).ToList()
+    End Function
+
+    ''' <summary>
+    ''' Arranges the dealt cards: each card named goes into the seat's hand and a card of that hand
+    ''' not named takes its place, so every count stays as dealt.
+    ''' </summary>
+    Public Sub GiveTo(ByVal Seat As WH, ParamArray Wanted() As Integer)
+        For Each W As Integer In Wanted
+            If Cards(W).Pos = Seat Then Continue For
+            Dim Out As Integer = Hand(Seat).First(Function(I) Not Wanted.Contains(I))
+            Cards(Out).Pos = Cards(W).Pos
+            If Cards(W).Pos = WH.InDiscard Then DCard(Array.IndexOf(DCard, W)) = Out
+            Cards(W).Pos = Seat
+        Next
+        Run("SortDeck")
+        Run("SortDiscard")
+        Run("SortHandAll", Seat)
+    End Sub
+
+    Public ReadOnly Property DCard As Integer()
+        Get
+            Return CType(Field("DCard"), Integer())
+        End Get
+    End Property
+
+    Public ReadOnly Property Turn As Boolean()
+        Get
+            Return CType(Field("Turn"), Boolean())
+        End Get
+    End Property
 
     ''' <summary>Calls one of Table's own methods by name.</summary>
     Public Function Run(ByVal Name As String, ParamArray Args() As Object) As Object
