@@ -267,7 +267,7 @@ Partial Public Class Table
     Private Sub ReplenishStock()
         If NCS = 0 Then
             Dim Ctr As Integer
-            If Replenished <= 3 Then
+            If Replenished < 2 Then
                 MessageBox.Show(My.Settings.Pname & " Stock card pile is empty and has been replaced " & Replenished & " times. Discard cards, except the top card, will now be placed in Stock pile.", "Stock empty.", MessageBoxButtons.OK, MessageBoxIcon.Information _
       , MessageBoxDefaultButton.Button1)
             Else

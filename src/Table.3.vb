@@ -131,6 +131,11 @@ Partial Public Class Table
             LblEpoints.Text = My.Settings.Ename & " " & My.Settings.TSE
             ' Totals and round come from settings before SetItUp and SetUpNewHand deal the hand.
             LblToRnd.Text = "To Round: " & CStr(My.Settings.Roundnumber)
+            ' The saved totals stand in for the rounds already played, so the totals go on from them.
+            Points(0, My.Settings.Roundnumber) = My.Settings.TSP
+            Points(1, My.Settings.Roundnumber) = My.Settings.TSW
+            Points(2, My.Settings.Roundnumber) = My.Settings.TSN
+            Points(3, My.Settings.Roundnumber) = My.Settings.TSE
             GameStarted = True
             SetItUp()
             SetUpNewHand()

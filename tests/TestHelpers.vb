@@ -86,9 +86,16 @@ Public Class TableFixture
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, {New MouseEventArgs(Button, 1, 5, 5, 0)})
     End Sub
 
-    ''' <summary>Deals a new game with F2; the seats play until it is the player's turn.</summary>
+    ''' <summary>
+    ''' Deals a new game with F2; the seats play until it is the player's turn. A deal in which a
+    ''' seat has already melded is dealt again, so the tests arrange cards that are still in hand.
+    ''' </summary>
     Public Sub DealToPlayer()
         Table.NewToolStripMenuItem.PerformClick()
+        Do While Hand(WH.InMeld).Any()
+            Answer("Yes")
+            Table.NewToolStripMenuItem.PerformClick()
+        Loop
         Assert.True(Turn(0))
     End Sub
 

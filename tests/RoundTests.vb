@@ -1,0 +1,138 @@
+''' <summary>
+''' The computer seats, the rounds and the scoring. Card numbers as in PlayerTests.
+''' </summary>
+Public Class RoundTests
+
+    Private Shared Function HandPoints(ByVal Seat As WH) As Integer
+        Return TableFixture.Hand(Seat).Sum(Function(C) Cards(C).Points)
+    End Function
+
+    ''' <summary>Moves every stock card onto the discard pile through the table's own code.</summary>
+    Private Shared Sub EmptyTheStock(ByVal T As TableFixture)
+        For Each C As Integer In TableFixture.Hand(WH.InStock)
+            T.Run("AddCardDiscard", C)
+        Next
+        T.Run("SortDeck")
+    End Sub
+
+    <Fact>
+    Public Sub TheSeatsTakeMakeTheirContractDiscardAndHandOn()
+        Using T As New TableFixture
+            T.DealToPlayer()
+            T.GiveTo(WH.WHW, 6, 19, 32, 9, 22, 35)
+            Dim Messages As New List(Of String)
+            AddHandler T.Table.LblBots.TextChanged, Sub() Messages.Add(T.Table.LblBots.Text)
+            T.Table.CmdStock.PerformClick()
+            TableFixture.ClickOn(Cds(TableFixture.Hand().First()), MouseButtons.Right)
+            For Each Name As String In {My.MySettings.Default.Wname, My.MySettings.Default.Nname, My.MySettings.Default.Ename}
+                Assert.Contains(Name & "  taking Discard/Stock card. If Stock then Discard offered.", Messages)
+                Assert.Contains(Name & "  discard card.", Messages)
+            Next
+            Assert.Contains(Messages, Function(M) M.StartsWith(My.MySettings.Default.Wname & "  Melding "))
+            Assert.True(CType(T.Field("ContractMade"), Boolean())(1))
+            Assert.True(Melds(1).Made And Melds(2).Made)
+            Assert.Equal(3, Melds(1).NCM)
+            Assert.True(TableFixture.Hand(WH.WHW).Count <= 5)
+            Assert.True(T.Turn(0))
+            Assert.Contains(My.MySettings.Default.Pname & "  it's now your turn.", Messages)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnEmptyStockIsRefilledOnceThenTheRoundIsScored()
+        Using T As New TableFixture
+            T.DealToPlayer()
+            EmptyTheStock(T)
+            Dim Top As Integer = T.DCard(CInt(T.Field("NCD")))
+            Dim Pile As Integer = CInt(T.Field("NCD"))
+            T.Answer("OK")
+            Dim Drawn As Integer = CInt(T.Run("GetSingleCard"))
+            Assert.Equal(0, T.Unanswered)
+            Assert.Equal(WH.InStock, Cards(Drawn).Pos)
+            Assert.Equal(1, CInt(T.Field("NCD")))
+            Assert.Equal(Top, T.DCard(1))
+            Assert.Equal(Pile - 1, CInt(T.Field("NCS")))
+            Assert.False(T.Table.FramScore.Visible)
+            EmptyTheStock(T)
+            T.Answer("OK")
+            Assert.Equal(0, CInt(T.Run("GetSingleCard")))
+            Assert.Equal(0, T.Unanswered)
+            Assert.True(T.Table.FramScore.Visible)
+            Assert.Equal("No outright winner on this round. See above for details.", T.Table.LblWhoWon.Text)
+            Assert.Equal(CStr(HandPoints(WH.WHP)), T.Table.LblPscore1.Text)
+            Assert.Equal(CStr(HandPoints(WH.WHE)), T.Table.LblEscore1.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ARoundEndsWhenAHandIsEmptyAndTheNextRoundDeals()
+        Using T As New TableFixture
+            T.DealToPlayer()
+            T.GiveTo(WH.WHP, 6, 19, 32, 9, 22, 35, 58)
+            T.Table.CmdDiscard.PerformClick()
+            For Each C As Integer In {6, 19, 32}
+                TableFixture.ClickOn(Cds(C))
+            Next
+            TableFixture.ClickOn(MeldLbl(7))
+            For Each C As Integer In {9, 22, 35}
+                TableFixture.ClickOn(Cds(C))
+            Next
+            TableFixture.ClickOn(MeldLbl(8))
+            TableFixture.ClickOn(Cds(TableFixture.Hand().First(Function(C) C <> 58)), MouseButtons.Right)
+            T.Table.CmdStock.PerformClick()
+            For Each Other As Integer In TableFixture.Hand().Where(Function(C) C <> 58)
+                Cards(Other).Pos = WH.InStock
+            Next
+            Dim West As Integer = HandPoints(WH.WHW)
+            Dim North As Integer = HandPoints(WH.WHN)
+            Dim Dealer As Integer = My.MySettings.Default.Dealer
+            TableFixture.ClickOn(MeldLbl(7))
+            Assert.True(T.Table.FramScore.Visible)
+            Assert.Equal(My.MySettings.Default.Pname & " won this round. See above for details.", T.Table.LblWhoWon.Text)
+            Assert.Equal("0", T.Table.LblPscore1.Text)
+            Assert.Equal(CStr(West), T.Table.LblWscore1.Text)
+            Assert.Equal(CStr(North), T.Table.LblNscoreTotal.Text)
+            Assert.Equal(North, My.MySettings.Default.TSN)
+            Assert.Equal("Round 2", T.Table.NextRound.Text)
+            T.Table.NextRound.PerformClick()
+            Assert.Equal(2, My.MySettings.Default.Roundnumber)
+            Assert.Equal((Dealer + 1) Mod 4, My.MySettings.Default.Dealer)
+            Assert.Equal("Contract: Run 4 & Set 3.", T.Table.TSRndDetails.Text)
+            Assert.Equal("Run-S", MeldLbl(7).Text)
+            Assert.Equal(10, TableFixture.Hand().Count)
+            Assert.True(T.Turn(0))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AfterRoundSevenTheLowestTotalWinsAndATieCountsForNobody()
+        Using T As New TableFixture
+            Dim Won As Long = My.MySettings.Default.NGWP
+            For Each Tie As Boolean In {False, True}
+                My.MySettings.Default.Gamesaved = True
+                My.MySettings.Default.Roundnumber = 6
+                My.MySettings.Default.TSP = 0
+                My.MySettings.Default.TSW = If(Tie, 0, 1000)
+                My.MySettings.Default.TSN = 1000
+                My.MySettings.Default.TSE = 1000
+                T.Table.LoadToolStripMenuItem.PerformClick()
+                Assert.Equal(7, My.MySettings.Default.Roundnumber)
+                For Each C As Integer In TableFixture.Hand(WH.WHP).Concat(TableFixture.Hand(WH.WHW))
+                    Cards(C).Pos = WH.InStock
+                Next
+                Cards(1).Pos = WH.WHP
+                Cards(53).Pos = WH.WHW
+                For Round As Integer = 1 To 2
+                    EmptyTheStock(T)
+                    T.Answer("OK")
+                    T.Run("GetSingleCard")
+                Next
+                Assert.Equal("New Game", T.Table.NextRound.Text)
+                Assert.Equal(2, My.MySettings.Default.TSP)
+            Next
+            Assert.Equal(Won + 1, My.MySettings.Default.NGWP)
+            Assert.Equal("Points tied on this game. See above. No statistics kept.", T.Table.LblWhoWon.Text)
+        End Using
+    End Sub
+
+End Class
