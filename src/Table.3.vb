@@ -79,7 +79,8 @@ Partial Public Class Table
     End Sub
     Private Sub ViewGamesWonStatisticsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewGamesWonStatisticsToolStripMenuItem.Click
         FramStats.Visible = True
-        FramScore.BringToFront()
+        FramStats.BringToFront()
+        PrintStats()
         Me.LblGamesP.Text = My.Settings.Pname & " Games Won:"
         LblGamesW.Text = My.Settings.Wname & " Games Won:"
         LblGamesN.Text = My.Settings.Nname & " Games Won:"
@@ -228,7 +229,7 @@ Partial Public Class Table
             SoundOffToolStripMenuItem.Checked = True
             SoundOnToolStripMenuItem.Checked = False
         End If
-        ' Speed 50, 200 and 400 map to Fast, Medium and Slow. Any other stored value leaves none
+        ' Speed 50, 200 and 800 map to Fast, Medium and Slow. Any other stored value leaves none
         ' of the speed items checked.
         If My.Settings.Speed = 50 Then
             FastToolStripMenuItem.Checked = True : MediumToolStripMenuItem.Checked = False : SlowToolStripMenuItem.Checked = False
@@ -236,7 +237,7 @@ Partial Public Class Table
         If My.Settings.Speed = 200 Then
             FastToolStripMenuItem.Checked = False : MediumToolStripMenuItem.Checked = True : SlowToolStripMenuItem.Checked = False
         End If
-        If My.Settings.Speed = 400 Then
+        If My.Settings.Speed = 800 Then
             FastToolStripMenuItem.Checked = False : MediumToolStripMenuItem.Checked = False : SlowToolStripMenuItem.Checked = True
         End If
         PrintBotsLabel(WH.WHP, _

@@ -189,13 +189,10 @@ Public Class PlayerTests
             T.DealToPlayer()
             T.Table.CmdStock.PerformClick()
             Dim Thrown As Integer = TableFixture.Hand().First()
-            Dim Discards As Integer = CInt(T.Field("NCD"))
-            T.OnOffer = Nothing
-            Dim Seen As Boolean
-            AddHandler T.Table.LblDiscard.TextChanged, Sub() Seen = Seen Or (T.DCard(CInt(T.Field("NCD"))) = Thrown)
-            T.OnOffer = "Pass"
+            Dim Messages As New List(Of String)
+            AddHandler T.Table.LblBots.TextChanged, Sub() Messages.Add(T.Table.LblBots.Text)
             TableFixture.ClickOn(Cds(Thrown), MouseButtons.Right)
-            Assert.True(Seen)
+            Assert.Equal(My.MySettings.Default.Wname & "  taking Discard/Stock card. If Stock then Discard offered.", Messages(0))
             Assert.NotEqual(WH.WHP, Cards(Thrown).Pos)
             Assert.True(T.Turn(0))
             Assert.Equal(10, TableFixture.Hand().Count)

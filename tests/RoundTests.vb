@@ -7,14 +7,6 @@ Public Class RoundTests
         Return TableFixture.Hand(Seat).Sum(Function(C) Cards(C).Points)
     End Function
 
-    ''' <summary>Moves every stock card onto the discard pile through the table's own code.</summary>
-    Private Shared Sub EmptyTheStock(ByVal T As TableFixture)
-        For Each C As Integer In TableFixture.Hand(WH.InStock)
-            T.Run("AddCardDiscard", C)
-        Next
-        T.Run("SortDeck")
-    End Sub
-
     <Fact>
     Public Sub TheSeatsTakeMakeTheirContractDiscardAndHandOn()
         Using T As New TableFixture
@@ -22,7 +14,7 @@ Public Class RoundTests
             T.GiveTo(WH.WHW, 6, 19, 32, 9, 22, 35)
             Dim Messages As New List(Of String)
             AddHandler T.Table.LblBots.TextChanged, Sub() Messages.Add(T.Table.LblBots.Text)
-            T.Table.CmdStock.PerformClick()
+            T.Table.CmdDiscard.PerformClick()
             TableFixture.ClickOn(Cds(TableFixture.Hand().First()), MouseButtons.Right)
             For Each Name As String In {My.MySettings.Default.Wname, My.MySettings.Default.Nname, My.MySettings.Default.Ename}
                 Assert.Contains(Name & "  taking Discard/Stock card. If Stock then Discard offered.", Messages)
@@ -42,7 +34,7 @@ Public Class RoundTests
     Public Sub AnEmptyStockIsRefilledOnceThenTheRoundIsScored()
         Using T As New TableFixture
             T.DealToPlayer()
-            EmptyTheStock(T)
+            T.EmptyTheStock()
             Dim Top As Integer = T.DCard(CInt(T.Field("NCD")))
             Dim Pile As Integer = CInt(T.Field("NCD"))
             T.Answer("OK")
@@ -53,7 +45,7 @@ Public Class RoundTests
             Assert.Equal(Top, T.DCard(1))
             Assert.Equal(Pile - 1, CInt(T.Field("NCS")))
             Assert.False(T.Table.FramScore.Visible)
-            EmptyTheStock(T)
+            T.EmptyTheStock()
             T.Answer("OK")
             Assert.Equal(0, CInt(T.Run("GetSingleCard")))
             Assert.Equal(0, T.Unanswered)
@@ -122,16 +114,17 @@ Public Class RoundTests
                 Next
                 Cards(1).Pos = WH.WHP
                 Cards(53).Pos = WH.WHW
-                For Round As Integer = 1 To 2
-                    EmptyTheStock(T)
-                    T.Answer("OK")
-                    T.Run("GetSingleCard")
-                Next
+                T.RunOutOfStockTwice()
                 Assert.Equal("New Game", T.Table.NextRound.Text)
                 Assert.Equal(2, My.MySettings.Default.TSP)
             Next
             Assert.Equal(Won + 1, My.MySettings.Default.NGWP)
             Assert.Equal("Points tied on this game. See above. No statistics kept.", T.Table.LblWhoWon.Text)
+            T.Answer("OK")
+            T.Table.CmdSaveExit.PerformClick()
+            Assert.Equal(0, T.Unanswered)
+            Assert.False(My.MySettings.Default.Gamesaved)
+            Assert.Equal(0, My.MySettings.Default.Roundnumber)
         End Using
     End Sub
 

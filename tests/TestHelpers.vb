@@ -7,7 +7,7 @@ Imports System.Reflection
 Public Class TableFixture
     Implements IDisposable
 
-    Public ReadOnly Table As Table
+    Public Table As Table
     Private ReadOnly Saved As New Dictionary(Of String, Object)
     Private ReadOnly Answers As New Queue(Of String())
     Private ReadOnly Clicker As New Timer With {.Interval = 50}
@@ -28,6 +28,11 @@ Public Class TableFixture
         My.MySettings.Default.Gamesaved = False
         AddHandler Clicker.Tick, AddressOf ClickAnswer
         Clicker.Start()
+        Start()
+    End Sub
+
+    ''' <summary>The program's own start: its main form, shown behind the registration dialog.</summary>
+    Private Sub Start()
         Dim App As New My.MyApplication
         GetType(My.MyApplication).GetMethod("OnCreateMainForm", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(App, Nothing)
         Table = CType(GetType(ApplicationServices.WindowsFormsApplicationBase).GetProperty("MainForm", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(App), Table)
@@ -36,6 +41,29 @@ Public Class TableFixture
         Application.DoEvents()
     End Sub
 
+    ''' <summary>Closes the program and starts it again with the settings it saved.</summary>
+    Public Sub Restart()
+        Close()
+        My.MySettings.Default.Reload()
+        Start()
+    End Sub
+
+    ''' <summary>Moves every stock card onto the discard pile through the table's own code.</summary>
+    Public Sub EmptyTheStock()
+        For Each C As Integer In Hand(WH.InStock)
+            Run("AddCardDiscard", C)
+        Next
+        Run("SortDeck")
+    End Sub
+
+    ''' <summary>Ends the round as an empty stock does the second time.</summary>
+    Public Sub RunOutOfStockTwice()
+        For Refill As Integer = 1 To 2
+            EmptyTheStock()
+            Answer("OK")
+            Run("GetSingleCard")
+        Next
+    End Sub
     ''' <summary>Queues the button text of the next dialog to answer, and text to type first.</summary>
     Public Sub Answer(ByVal ButtonText As String, Optional ByVal Typed As String = Nothing)
         Answers.Enqueue(New String() {ButtonText, Typed})
@@ -60,9 +88,9 @@ Public Class TableFixture
         End If
         If Answers.Count = 0 Then Return
         For Each Dialog As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Dialog Is Table Then Continue For
+            If Dialog Is Table OrElse Not Dialog.Visible Then Continue For
             For Each C As Control In AllControls(Dialog)
-                If TypeOf C Is Button AndAlso C.Text.Replace("&", "") = Answers.Peek()(0) Then
+                If TypeOf C Is Button AndAlso C.Visible AndAlso C.Text.Replace("&", "") = Answers.Peek()(0) Then
                     Dim Typed As String = Answers.Dequeue()(1)
                     If Typed IsNot Nothing Then AllControls(Dialog).OfType(Of TextBox)().First().Text = Typed
                     Dialog.BeginInvoke(Sub() CType(C, Button).PerformClick())
@@ -83,7 +111,12 @@ Public Class TableFixture
 
     ''' <summary>Clicks a card or meld label as the mouse does, with the left or right button.</summary>
     Public Shared Sub ClickOn(ByVal Target As Control, Optional ByVal Button As MouseButtons = MouseButtons.Left)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, {New MouseEventArgs(Button, 1, 5, 5, 0)})
+        Mouse(Target, "OnClick", Button, 5, 5)
+    End Sub
+
+    ''' <summary>Raises a mouse event of a control, as the mouse does at X, Y inside it.</summary>
+    Public Shared Sub Mouse(ByVal Target As Control, ByVal Handler As String, ByVal Button As MouseButtons, ByVal X As Integer, ByVal Y As Integer)
+        GetType(Control).GetMethod(Handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, {New MouseEventArgs(Button, 1, X, Y, 0)})
     End Sub
 
     ''' <summary>
@@ -148,10 +181,19 @@ Public Class TableFixture
         End Set
     End Property
 
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Clicker.Stop()
+    ''' <summary>
+    ''' Closes the table. Where the program has closed itself, its Application.Exit left a quit message
+    ''' for this thread, which a message loop takes here, as the end of the process would.
+    ''' </summary>
+    Private Sub Close()
+        If Table.IsDisposed Then Application.Run(New ApplicationContext)
         Field("AlreadyExited") = True
         Table.Dispose()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Clicker.Stop()
+        Close()
         For Each Pair In Saved
             My.MySettings.Default(Pair.Key) = Pair.Value
         Next
