@@ -2035,8 +2035,8 @@ Partial Class Table
         'Table
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(674, 612)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
+        Me.ClientSize = New System.Drawing.Size(780, 612)
         Me.Controls.Add(Me.FramStats)
         Me.Controls.Add(Me.FramLatestPoints)
         Me.Controls.Add(Me.PictureBox1)
