@@ -16,6 +16,7 @@ Partial Class Help
         Me.TxtRules.ReadOnly = True
         Me.TxtRules.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.TxtRules.Size = New System.Drawing.Size(560, 400)
+        Me.TxtRules.TabIndex = 1
         '
         'CmdClose
         '
@@ -23,6 +24,7 @@ Partial Class Help
         Me.CmdClose.Location = New System.Drawing.Point(497, 420)
         Me.CmdClose.Name = "CmdClose"
         Me.CmdClose.Size = New System.Drawing.Size(75, 25)
+        Me.CmdClose.TabIndex = 0
         Me.CmdClose.Text = "Close"
         '
         'Help

@@ -195,6 +195,8 @@ Partial Public Class Table
         SetItUp()
         MakingCards()
         MakingLabels()
+        ' The fanned deck would cover the start of the welcome message.
+        LblBots.BringToFront()
         If My.Settings.Registered Then
             Me.Text = "California Rummy - Registered copy."
         Else

@@ -221,6 +221,7 @@ Partial Public Class Table
                 End If
             End If
         Next
+        Return False
     End Function
 
     Private Function LayEmOffRunP(Meld As Integer) As Boolean
@@ -241,6 +242,7 @@ Partial Public Class Table
                 End If
             End If
         Next
+        Return False
     End Function
 
 #End Region
