@@ -82,15 +82,12 @@ Public Class PlayerTests
             TableFixture.ClickOn(MeldLbl(7))
             Assert.Contains(Messages, Function(M) M.Contains("wrong number cards for Set"))
             Assert.Equal(512, Cds(19).Top)
-            TableFixture.ClickOn(Cds(6)) : TableFixture.ClickOn(Cds(19)) : TableFixture.ClickOn(Cds(9))
             T.Answer("OK")
-            TableFixture.ClickOn(MeldLbl(7))
+            TableFixture.Meld(7, 6, 19, 9)
             Assert.Equal(0, T.Unanswered)
             Assert.Equal(WH.WHP, Cards(9).Pos)
-            TableFixture.ClickOn(Cds(6)) : TableFixture.ClickOn(Cds(19)) : TableFixture.ClickOn(Cds(32))
-            TableFixture.ClickOn(MeldLbl(7))
-            TableFixture.ClickOn(Cds(9)) : TableFixture.ClickOn(Cds(22)) : TableFixture.ClickOn(Cds(35))
-            TableFixture.ClickOn(MeldLbl(8))
+            TableFixture.Meld(7, 6, 19, 32)
+            TableFixture.Meld(8, 9, 22, 35)
             Assert.All({6, 19, 32}, Sub(C) Assert.True(Cards(C).Pos = WH.InMeld And Cards(C).InMeld(7)))
             Assert.All({9, 22, 35}, Sub(C) Assert.True(Cards(C).InMeld(8)))
             Assert.True(CType(T.Field("ContractMade"), Boolean())(0))
@@ -109,16 +106,10 @@ Public Class PlayerTests
             Assert.Equal(2, My.MySettings.Default.Roundnumber)
             T.GiveTo(WH.WHP, 30, 31, 32, 34)
             T.Table.CmdDiscard.PerformClick()
-            For Each C As Integer In {30, 31, 32, 34}
-                TableFixture.ClickOn(Cds(C))
-            Next
-            TableFixture.ClickOn(MeldLbl(7))
+            TableFixture.Meld(7, 30, 31, 32, 34)
             Assert.Equal(WH.WHP, Cards(34).Pos)
             T.GiveTo(WH.WHP, 30, 31, 32, 33)
-            For Each C As Integer In {30, 31, 32, 33}
-                TableFixture.ClickOn(Cds(C))
-            Next
-            TableFixture.ClickOn(MeldLbl(7))
+            TableFixture.Meld(7, 30, 31, 32, 33)
             Assert.All({30, 31, 32, 33}, Sub(C) Assert.True(Cards(C).InMeld(7)))
             Assert.Equal(Suits.Hearts, Melds(7).Suit)
             Assert.Equal(Ranks.Five, Melds(7).TCRank)
@@ -156,16 +147,7 @@ Public Class PlayerTests
     Public Sub AfterTheContractTheNextTurnLaysOffOnAMeld()
         Using T As New TableFixture
             T.DealToPlayer()
-            T.GiveTo(WH.WHP, 6, 19, 32, 9, 22, 35, 58)
-            T.Table.CmdDiscard.PerformClick()
-            For Each C As Integer In {6, 19, 32}
-                TableFixture.ClickOn(Cds(C))
-            Next
-            TableFixture.ClickOn(MeldLbl(7))
-            For Each C As Integer In {9, 22, 35}
-                TableFixture.ClickOn(Cds(C))
-            Next
-            TableFixture.ClickOn(MeldLbl(8))
+            T.MeldTwoSets()
             T.Answer("OK")
             TableFixture.ClickOn(MeldLbl(7))
             Assert.Equal(0, T.Unanswered)

@@ -60,16 +60,7 @@ Public Class RoundTests
     Public Sub ARoundEndsWhenAHandIsEmptyAndTheNextRoundDeals()
         Using T As New TableFixture
             T.DealToPlayer()
-            T.GiveTo(WH.WHP, 6, 19, 32, 9, 22, 35, 58)
-            T.Table.CmdDiscard.PerformClick()
-            For Each C As Integer In {6, 19, 32}
-                TableFixture.ClickOn(Cds(C))
-            Next
-            TableFixture.ClickOn(MeldLbl(7))
-            For Each C As Integer In {9, 22, 35}
-                TableFixture.ClickOn(Cds(C))
-            Next
-            TableFixture.ClickOn(MeldLbl(8))
+            T.MeldTwoSets()
             TableFixture.ClickOn(Cds(TableFixture.Hand().First(Function(C) C <> 58)), MouseButtons.Right)
             T.Table.CmdStock.PerformClick()
             For Each Other As Integer In TableFixture.Hand().Where(Function(C) C <> 58)

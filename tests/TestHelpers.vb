@@ -114,6 +114,25 @@ Public Class TableFixture
         Mouse(Target, "OnClick", Button, 5, 5)
     End Sub
 
+    ''' <summary>Raises the cards with clicks, then clicks the meld label.</summary>
+    Public Shared Sub Meld(ByVal Label As Integer, ParamArray Raised() As Integer)
+        For Each C As Integer In Raised
+            ClickOn(Cds(C))
+        Next
+        ClickOn(MeldLbl(Label))
+    End Sub
+
+    ''' <summary>
+    ''' Round 1, the player's turn: gives the player the Sevens 6, 19, 32 and 58 and the Tens 9, 22,
+    ''' 35, takes the discard and melds the two sets of the contract.
+    ''' </summary>
+    Public Sub MeldTwoSets()
+        GiveTo(WH.WHP, 6, 19, 32, 9, 22, 35, 58)
+        Table.CmdDiscard.PerformClick()
+        Meld(7, 6, 19, 32)
+        Meld(8, 9, 22, 35)
+    End Sub
+
     ''' <summary>Raises a mouse event of a control, as the mouse does at X, Y inside it.</summary>
     Public Shared Sub Mouse(ByVal Target As Control, ByVal Handler As String, ByVal Button As MouseButtons, ByVal X As Integer, ByVal Y As Integer)
         GetType(Control).GetMethod(Handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, {New MouseEventArgs(Button, 1, X, Y, 0)})
