@@ -90,6 +90,11 @@ Partial Public Class Table
     Private Sub HelpToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpToolStripMenuItem.Click
         Help.ShowDialog()
     End Sub
+    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
+        ' Mono hands the shortcut of a top-level menu item to no item, so F1 is passed on here.
+        If keyData = HelpToolStripMenuItem.ShortcutKeys Then HelpToolStripMenuItem.PerformClick() : Return True
+        Return MyBase.ProcessCmdKey(msg, keyData)
+    End Function
     Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
         Dim result As DialogResult
         If GameStarted Then

@@ -14,7 +14,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub HelpShowsTheRulesResource()
+    Public Sub F1ShowsTheRulesResource()
         Using T As New TableFixture
             Dim Rules As String = Nothing
             Dim Reader As New Timer With {.Interval = 50}
@@ -26,7 +26,7 @@ Public Class FormTests
                                         Shown.CmdClose.PerformClick()
                                     End Sub
             Reader.Start()
-            T.Table.HelpToolStripMenuItem.PerformClick()
+            T.Run("ProcessCmdKey", New Message With {.Msg = &H100}, Keys.F1)
             Reader.Stop()
             Assert.Equal(My.Resources.WkeRulesShanghai, Rules)
             Assert.Contains("Round 7: 3 runs of 4.", Rules)
