@@ -31,6 +31,31 @@ Public Class RoundTests
     End Sub
 
     <Fact>
+    Public Sub ASeatHoldingAPairClaimsTheOfferedDiscardWithMayI()
+        Using T As New TableFixture
+            T.DealToPlayer()
+            Dim Top As Integer = T.DCard(CInt(T.Field("NCD")))
+            If Top > 104 Then
+                T.GiveTo(WH.WHP, Top)
+                Top = T.DCard(CInt(T.Field("NCD")))
+            End If
+            Dim Pair() As Integer = Enumerable.Range(1, 104).Where(Function(C) C <> Top AndAlso Cards(C).Rank = Cards(Top).Rank).Take(2).ToArray()
+            T.GiveTo(WH.WHW, Pair)
+            For Each Other As Integer In TableFixture.Hand(WH.WHW).Where(Function(C) Cards(C).Rank = Cards(Top).Rank AndAlso Not Pair.Contains(C))
+                Cards(Other).Pos = WH.InStock
+            Next
+            Dim Held As Integer = TableFixture.Hand(WH.WHW).Count
+            Dim Messages As New List(Of String)
+            AddHandler T.Table.LblBots.TextChanged, Sub() Messages.Add(T.Table.LblBots.Text)
+            T.Run("MayIfrom", WH.WHP)
+            Assert.Contains(My.MySettings.Default.Wname & "  says May I? taking Discard and 2 Stock cards.", Messages)
+            Assert.Equal(WH.WHW, Cards(Top).Pos)
+            Assert.Equal(Held + 3, TableFixture.Hand(WH.WHW).Count)
+            Assert.Equal(1, CType(T.Field("MayITwice"), Integer())(1))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AnEmptyStockIsRefilledOnceThenTheRoundIsScored()
         Using T As New TableFixture
             T.DealToPlayer()
