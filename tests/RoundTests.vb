@@ -24,7 +24,8 @@ Public Class RoundTests
             Assert.True(CType(T.Field("ContractMade"), Boolean())(1))
             Assert.True(Melds(1).Made And Melds(2).Made)
             Assert.Equal(3, Melds(1).NCM)
-            Assert.True(TableFixture.Hand(WH.WHW).Count <= 5)
+            ' 10 dealt and 1 taken, 6 melded and 1 discarded, and 3 for each May I that West said since.
+            Assert.True(TableFixture.Hand(WH.WHW).Count <= 4 + 3 * CType(T.Field("MayITwice"), Integer())(1))
             Assert.True(T.Turn(0))
             Assert.Contains(My.MySettings.Default.Pname & "  it's now your turn.", Messages)
         End Using
@@ -44,6 +45,8 @@ Public Class RoundTests
             For Each Other As Integer In TableFixture.Hand(WH.WHW).Where(Function(C) Cards(C).Rank = Cards(Top).Rank AndAlso Not Pair.Contains(C))
                 Cards(Other).Pos = WH.InStock
             Next
+            ' The seats may have played before the player's first turn; West has said no May I yet.
+            CType(T.Field("MayITwice"), Integer())(1) = 0
             Dim Held As Integer = TableFixture.Hand(WH.WHW).Count
             Dim Messages As New List(Of String)
             AddHandler T.Table.LblBots.TextChanged, Sub() Messages.Add(T.Table.LblBots.Text)
