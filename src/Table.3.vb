@@ -104,6 +104,7 @@ Partial Public Class Table
                 ' fresh game.
                 My.Settings.TSP = 0 : My.Settings.TSW = 0 : My.Settings.TSN = 0 : My.Settings.TSE = 0 : My.Settings.Roundnumber = 0 : My.Settings.Gamesaved = False
                 My.Settings.Save()
+                AlreadyExited = True
                 Me.Close()
                 Application.Exit()
                 End
