@@ -111,8 +111,6 @@ Public Module VarsSetUpPublicSubFunction
     ''' value, Ten to King 10, Ace 15, Joker 25.
     ''' </summary>
     Public Sub SetItUp()
-        Dim SuitNames() As String = {"Diamonds", "Clubs", "Hearts", "Spades"}
-        Dim RankNames() As String = {"Two", "Three", "Four", "Five", "Six", "Seven", "Eight", "Nine", "Ten", "Jack", "Queen", "King", "Ace"}
         Dim RankKeys() As String = {"2", "3", "4", "5", "6", "7", "8", "9", "10", "J", "Q", "K", "A"}
         Dim I As Integer = 0
         For Deck As Integer = 1 To 2
@@ -121,8 +119,9 @@ Public Module VarsSetUpPublicSubFunction
                     I += 1
                     Cards(I).Suit = CType(Suits.Diamonds + S, Suits)
                     Cards(I).Rank = CType(Ranks.Two + R, Ranks)
-                    Cards(I).Img = CType(My.Resources.ResourceManager.GetObject(SuitNames(S).Substring(0, 1) & RankKeys(R)), Image)
-                    Cards(I).DisplayName = RankNames(R) & " of " & SuitNames(S)
+                    ' The face is named by the suit's initial and the rank, as D2 or SA.
+                    Cards(I).Img = CType(My.Resources.ResourceManager.GetObject(Cards(I).Suit.ToString().Substring(0, 1) & RankKeys(R)), Image)
+                    Cards(I).DisplayName = Cards(I).Rank.ToString() & " of " & Cards(I).Suit.ToString()
                     Cards(I).Points = If(R < 8, R + 2, If(R < 12, 10, 15))
                 Next R
             Next S
