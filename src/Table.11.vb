@@ -407,15 +407,16 @@ Partial Class Table
         Sd = 0
 
         ' The search stops at the first pair found, so only the lowest-index pair is ever tried,
-        ' even if another pair would fit.
+        ' even if another pair would fit. Both cards of the pair are held by Who and are in no
+        ' run or set yet.
         For j = 1 To 104
-            Tst = (Cards(j).Pos = Who)
+            Tst = (Cards(j).Pos = Who And Cards(j).InRun = False And Cards(j).inSet = False)
             If Tst Then
                 Dim PickCard As Boolean
 
                 ' The pair is taken from neighbouring indexes j and j+1. It is found only where
                 ' the card order puts consecutive ranks of one suit side by side.
-                PickCard = (Cards(j).Suit = St And (Cards(j + 1).Suit = St))
+                PickCard = (Cards(j).Suit = St And Cards(j + 1).Suit = St And Cards(j + 1).Pos = Who And Cards(j + 1).InRun = False And Cards(j + 1).inSet = False)
                 If PickCard Then
                     PickCard = (Cards(j).Rank = Cards(j + 1).Rank - 1)
                     If PickCard Then
@@ -434,7 +435,7 @@ Partial Class Table
 
         If Tst2 Then
             For k = 1 To 104
-                Tst = (Cards(k).Pos = Who)
+                Tst = (Cards(k).Pos = Who And Cards(k).InRun = False And Cards(k).inSet = False)
                 If Tst Then
 
                     Tst = (Cards(k).Suit = St)
@@ -448,11 +449,10 @@ Partial Class Table
                             Tst3 = (Cards(k).Rank = Cards(Fd).Rank - 2)
                             If Tst3 Then
                                 FCard(Who, Run) = k
-                                ' This loop has no exit, so every joker at indexes 105 to 108 held
-                                ' by Who gets the new rank and suit. SCard ends on the highest
-                                ' such index.
+                                ' The first joker held by Who that is in no run or set becomes
+                                ' SCard.
                                 For L = 105 To 108
-                                    Tst2 = (Cards(L).Pos = Who)
+                                    Tst2 = (Cards(L).Pos = Who And Cards(L).InRun = False And Cards(L).inSet = False)
                                     If Tst2 Then
                                         SCard(Who, Run) = L
                                         ' The joker takes the rank one below the pair and the
@@ -461,6 +461,7 @@ Partial Class Table
                                         Cards(L).Rank = Cards(Fd).Rank - 1
 
                                         Cards(L).Suit = Cards(Fd).Suit
+                                        Exit For
                                     End If
                                 Next
                                 TCard(Who, Run) = Fd
@@ -499,7 +500,7 @@ Partial Class Table
         If Tst2 Then
             For KK = 1 To 104
                 Dim Picard1 As Boolean
-                Picard1 = (Cards(KK).Pos = Who)
+                Picard1 = (Cards(KK).Pos = Who And Cards(KK).InRun = False And Cards(KK).inSet = False)
                 If Picard1 Then
                     Dim PicCard2 As Boolean
                     PicCard2 = (Cards(KK).Suit = St)
@@ -515,16 +516,17 @@ Partial Class Table
                             If PicCard4 Then
                                 FCard(Who, Run) = Fd
                                 SCard(Who, Run) = Sd
-                                ' As in the first pattern, every joker held by Who is rewritten
-                                ' here, and TCard keeps the highest such index.
+                                ' As in the first pattern, the first free joker held by Who
+                                ' becomes TCard.
                                 For Hj = 105 To 108
                                     Dim PicCard5 As Boolean
-                                    PicCard5 = (Cards(Hj).Pos = Who)
+                                    PicCard5 = (Cards(Hj).Pos = Who And Cards(Hj).InRun = False And Cards(Hj).inSet = False)
                                     If PicCard5 Then
                                         TCard(Who, Run) = Hj
                                         Cards(Hj).Rank = Cards(Sd).Rank + 1
 
                                         Cards(Hj).Suit = Cards(Fd).Suit
+                                        Exit For
                                     End If
                                 Next
 

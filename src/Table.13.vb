@@ -366,6 +366,7 @@ Partial Public Class Table
                     End If
                 Next
 
+                If x < 3 Then Return False
                 If FCard(Who, 1) <= 0 Or SCard(Who, 1) <= 0 Or TCard(Who, 1) <= 0 Or LCard(Who, 1) <= 0 Then Return False
                 ' Round 6 needs two complete runs, and the set may share no card with either of
                 ' them.

@@ -21,16 +21,16 @@ Partial Public Class Table
         ' searches in this class only pick from 1 to 104.
         For X = 1 To 108
             If Cards(X).Pos = Who Then
-                ' A card moves only when the scan reaches the index in CD(Pos), so the four
-                ' indices are used in order. An index lower than the one before it is never
-                ' reached, and no card after it is melded either.
-                If X = CD(Pos) Then
+                ' A card moves when the scan reaches any of the four indices in CD, so the slots
+                ' may hold them in any order, as a joker in the middle of a run or cards from
+                ' both decks do.
+                If X = CD(1) Or X = CD(2) Or X = CD(3) Or X = CD(4) Then
                     Cards(X).Pos = WH.InMeld
                     Cards(X).InMeld(MI) = True
-                    PrintBotsLabel(Who, " Melding " & Cards(CD(Pos)).DisplayName)
-                    Cds(CD(Pos)).Image = Cards(CD(Pos)).Img
+                    PrintBotsLabel(Who, " Melding " & Cards(X).DisplayName)
+                    Cds(X).Image = Cards(X).Img
                     Melds(MI).NCM += 1
-                    MoveToMelds(Who, MI, CD(Pos))
+                    MoveToMelds(Who, MI, X)
                     ' The meld is re-sorted after each card so it stays in run order as it grows.
                     SortMeldsRun(MI)
                     Pos += 1
@@ -133,7 +133,7 @@ Partial Public Class Table
             End If
         End If
 
-        If RankF <> Ranks.NoRank And RankS > 15 Then
+        If RankF <> Ranks.NoRank And RankS <> Ranks.NoRank Then
             If FinalCheckSets(RankF, Who) And FinalCheckSets(RankS, Who) Then
                 GotIt = True
             End If

@@ -261,83 +261,84 @@ Partial Public Class Table
                 If MakeContractTwoRuns(Who) Then Exit Sub
             End If
 
-        End If
 
-        '====================================================
+            '====================================================
 
-        ClearInSetInRun(Who)
+            ClearInSetInRun(Who)
 
-        ' Same pattern as the Diamonds try above, with Clubs as the first-run suit.
-        If CheckForRunOf3(Who, 1, Suits.Clubs) Then AddJokerToRun(Who, 1)
-
-
-        CheckTheRun(Who, 2, Suits.Hearts)
-
-        If HasRun(Who, 1) And HasRun(Who, 2) Then
-            If MakeContractTwoRuns(Who) Then Exit Sub
-        End If
-
-        CheckTheRun(Who, 2, Suits.Diamonds)
-
-        If HasRun(Who, 1) And HasRun(Who, 2) Then
-            If MakeContractTwoRuns(Who) Then Exit Sub
-        End If
-
-        CheckTheRun(Who, 2, Suits.Spades)
-
-        If HasRun(Who, 1) And HasRun(Who, 2) Then
-            If MakeContractTwoRuns(Who) Then Exit Sub
-        End If
-
-        '=========================================================
-        ClearInSetInRun(Who)
-
-        ' Same pattern with Hearts as the first-run suit.
-        If CheckForRunOf3(Who, 1, Suits.Hearts) Then AddJokerToRun(Who, 1)
+            ' Same pattern as the Diamonds try above, with Clubs as the first-run suit.
+            If CheckForRunOf3(Who, 1, Suits.Clubs) Then AddJokerToRun(Who, 1)
 
 
-        CheckTheRun(Who, 2, Suits.Clubs)
+            CheckTheRun(Who, 2, Suits.Hearts)
 
-        If HasRun(Who, 1) And HasRun(Who, 2) Then
-            If MakeContractTwoRuns(Who) Then Exit Sub
-        End If
+            If HasRun(Who, 1) And HasRun(Who, 2) Then
+                If MakeContractTwoRuns(Who) Then Exit Sub
+            End If
 
-        CheckTheRun(Who, 2, Suits.Diamonds)
+            CheckTheRun(Who, 2, Suits.Diamonds)
 
-        If HasRun(Who, 1) And HasRun(Who, 2) Then
-            If MakeContractTwoRuns(Who) Then Exit Sub
-        End If
+            If HasRun(Who, 1) And HasRun(Who, 2) Then
+                If MakeContractTwoRuns(Who) Then Exit Sub
+            End If
 
-        CheckTheRun(Who, 2, Suits.Spades)
+            CheckTheRun(Who, 2, Suits.Spades)
 
-        If HasRun(Who, 1) And HasRun(Who, 2) Then
-            If MakeContractTwoRuns(Who) Then Exit Sub
-        End If
+            If HasRun(Who, 1) And HasRun(Who, 2) Then
+                If MakeContractTwoRuns(Who) Then Exit Sub
+            End If
 
-        '====================================================
+            '=========================================================
+            ClearInSetInRun(Who)
 
-        ClearInSetInRun(Who)
-
-        ' Same pattern with Spades as the first-run suit.
-        If CheckForRunOf3(Who, 1, Suits.Spades) Then AddJokerToRun(Who, 1)
+            ' Same pattern with Hearts as the first-run suit.
+            If CheckForRunOf3(Who, 1, Suits.Hearts) Then AddJokerToRun(Who, 1)
 
 
-        CheckTheRun(Who, 2, Suits.Clubs)
+            CheckTheRun(Who, 2, Suits.Clubs)
 
-        If HasRun(Who, 1) And HasRun(Who, 2) Then
-            If MakeContractTwoRuns(Who) Then Exit Sub
-        End If
+            If HasRun(Who, 1) And HasRun(Who, 2) Then
+                If MakeContractTwoRuns(Who) Then Exit Sub
+            End If
 
-        CheckTheRun(Who, 2, Suits.Diamonds)
+            CheckTheRun(Who, 2, Suits.Diamonds)
 
-        If HasRun(Who, 1) And HasRun(Who, 2) Then
-            If MakeContractTwoRuns(Who) Then Exit Sub
-        End If
+            If HasRun(Who, 1) And HasRun(Who, 2) Then
+                If MakeContractTwoRuns(Who) Then Exit Sub
+            End If
 
-        CheckTheRun(Who, 2, Suits.Hearts)
+            CheckTheRun(Who, 2, Suits.Spades)
 
-        If HasRun(Who, 1) And HasRun(Who, 2) Then
-            If MakeContractTwoRuns(Who) Then Exit Sub
+            If HasRun(Who, 1) And HasRun(Who, 2) Then
+                If MakeContractTwoRuns(Who) Then Exit Sub
+            End If
+
+            '====================================================
+
+            ClearInSetInRun(Who)
+
+            ' Same pattern with Spades as the first-run suit.
+            If CheckForRunOf3(Who, 1, Suits.Spades) Then AddJokerToRun(Who, 1)
+
+
+            CheckTheRun(Who, 2, Suits.Clubs)
+
+            If HasRun(Who, 1) And HasRun(Who, 2) Then
+                If MakeContractTwoRuns(Who) Then Exit Sub
+            End If
+
+            CheckTheRun(Who, 2, Suits.Diamonds)
+
+            If HasRun(Who, 1) And HasRun(Who, 2) Then
+                If MakeContractTwoRuns(Who) Then Exit Sub
+            End If
+
+            CheckTheRun(Who, 2, Suits.Hearts)
+
+            If HasRun(Who, 1) And HasRun(Who, 2) Then
+                If MakeContractTwoRuns(Who) Then Exit Sub
+            End If
+
         End If
 
         '=========================================

@@ -155,10 +155,12 @@ Partial Public Class Table
                     End If
 
                     ' Reset before the next suit, so a suit that gave a run but not both sets
-                    ' leaves no partial sets behind.
-                    PotentialSet1 = Ranks.NoRank
-                    PotentialSet2 = Ranks.NoRank
-                    ClearInSetInRun(Who)
+                    ' leaves no partial sets behind. A suit that gave both keeps them.
+                    If YesMeld = False Then
+                        PotentialSet1 = Ranks.NoRank
+                        PotentialSet2 = Ranks.NoRank
+                        ClearInSetInRun(Who)
+                    End If
 
                     If HasRun(Who, 1) = False And YesMeld = False Then
                         CheckTheRun(Who, 1, Suits.Clubs)
@@ -188,9 +190,11 @@ Partial Public Class Table
                         End If
                     End If
 
-                    PotentialSet1 = Ranks.NoRank
-                    PotentialSet2 = Ranks.NoRank
-                    ClearInSetInRun(Who)
+                    If YesMeld = False Then
+                        PotentialSet1 = Ranks.NoRank
+                        PotentialSet2 = Ranks.NoRank
+                        ClearInSetInRun(Who)
+                    End If
 
                     If HasRun(Who, 1) = False And YesMeld = False Then
                         CheckTheRun(Who, 1, Suits.Hearts)
@@ -220,9 +224,11 @@ Partial Public Class Table
                         End If
                     End If
 
-                    PotentialSet1 = Ranks.NoRank
-                    PotentialSet2 = Ranks.NoRank
-                    ClearInSetInRun(Who)
+                    If YesMeld = False Then
+                        PotentialSet1 = Ranks.NoRank
+                        PotentialSet2 = Ranks.NoRank
+                        ClearInSetInRun(Who)
+                    End If
 
                     If HasRun(Who, 1) = False And YesMeld = False Then
                         CheckTheRun(Who, 1, Suits.Spades)
@@ -252,9 +258,9 @@ Partial Public Class Table
                         End If
                     End If
 
-                    ' Fallback for two jokers: whatever run is held is paired with two pairs, and
-                    ' each pair is made into a set by adding one joker.
-                    If HasRun(Who, 1) = True Then
+                    ' Fallback for two jokers when no suit gave both sets: whatever run is held is
+                    ' paired with two pairs, and each pair is made into a set by adding one joker.
+                    If HasRun(Who, 1) = True And YesMeld = False Then
                         PotentialSet3 = Ranks.NoRank
                         For PotentialSet3 = Ranks.Ace To 1 Step -1
                             If TwoSameCheck(Who, PotentialSet3) = True Then
@@ -266,7 +272,7 @@ Partial Public Class Table
                     End If
 
                     ' The second pair is only tried after the first pair has taken its joker.
-                    If PotentialSet1 > 0 Then
+                    If PotentialSet1 > 0 And YesMeld = False Then
                         PotentialSet3 = Ranks.NoRank
                         For PotentialSet3 = Ranks.Ace To 1 Step -1
                             If TwoSameCheck(Who, PotentialSet3) = True Then

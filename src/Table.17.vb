@@ -200,9 +200,9 @@ Partial Public Class Table
                     RunSuit = Suits.NoSuit
                     RunSuit = Suits.Diamonds
                     Do
-                        If CheckForRunOf3(Who, 1, RunSuit) Then
-                            AddJokerToRun(Who, 1)
-                            HasRun(Who, 1) = True
+                        If CheckForRunOf3(Who, 2, RunSuit) Then
+                            AddJokerToRun(Who, 2)
+                            HasRun(Who, 2) = True
                             Exit Do
                         End If
                         RunSuit += 1

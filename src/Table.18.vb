@@ -198,11 +198,11 @@ Partial Public Class Table
 
                     For TheSuit = 1 To 7
 
-                        If CheckForRunOf3(Who, 1, TheSuit) = True Then
+                        If CheckForRunOf3(Who, 2, TheSuit) = True Then
 
-                            Call AddJokerToRun(Who, 1)
+                            Call AddJokerToRun(Who, 2)
 
-                            HasRun(Who, 1) = True
+                            HasRun(Who, 2) = True
 
                             Exit For
 
@@ -218,11 +218,11 @@ Partial Public Class Table
 
                     For TheSuit = 1 To 7
 
-                        If CheckForRunOf3(Who, 1, TheSuit) = True Then
+                        If CheckForRunOf3(Who, 3, TheSuit) = True Then
 
-                            Call AddJokerToRun(Who, 1)
+                            Call AddJokerToRun(Who, 3)
 
-                            HasRun(Who, 1) = True
+                            HasRun(Who, 3) = True
 
                             Exit For
 
@@ -382,11 +382,11 @@ Partial Public Class Table
 
                 For TheSuit = 1 To 7
 
-                    If CheckForRunOf3(Who, 2, TheSuit) = True Then
+                    If CheckForRunOf3(Who, 1, TheSuit) = True Then
 
-                        Call AddJokerToRun(Who, 2)
+                        Call AddJokerToRun(Who, 1)
 
-                        HasRun(Who, 2) = True
+                        HasRun(Who, 1) = True
 
                         Exit For
 
@@ -961,8 +961,15 @@ Partial Public Class Table
 
         WantDiscardRun2Check = False
 
-        ' ReDim without Preserve drops any earlier contents and gives slots 0 to NCH(Who).
+        ' ReDim without Preserve drops any earlier contents and gives slots 0 to NCH(Who), which
+        ' the hand's cards fill from slot 1.
         ReDim CardsBots(NCH(Who))
+        For I = 1 To 108
+            If Cards(I).Pos = Who Then
+                X += 1
+                CardsBots(X) = I
+            End If
+        Next I
 
         'SORT HAND
 

@@ -243,7 +243,7 @@ Partial Public Class Table
         Else
             If Melds(7).Made And Melds(8).Made And Melds(9).Made Then
                 ContractMade(0) = True
-            ElseIf (Melds(7).Made And Not Melds(8).Made) Or (Melds(7).Made And Not Melds(9).Made) Or (Not Melds(8).Made And Melds(9).Made) Or (Not Melds(9).Made And Melds(7).Made) Then
+            ElseIf (Melds(7).Made And Not Melds(8).Made) Or (Melds(7).Made And Not Melds(9).Made) Or (Not Melds(8).Made And Melds(9).Made) Or (Not Melds(9).Made And Melds(7).Made) Or (Melds(8).Made And Not Melds(7).Made) Then
                 ContractMade(0) = False
                 MessageBox.Show(My.Settings.Pname & " you have an unfinished contract. Please click 'Take Back' and try again. Afterwards right click to Discard.", "Contract incomplete.", MessageBoxButtons.OK, MessageBoxIcon.Stop, MessageBoxDefaultButton.Button1)
                 CmdTakeBack.Visible = True

@@ -201,7 +201,7 @@ Partial Public Class Table
                     If LayEmOffSetP(CInt(SelectedMeld)) Then Exit Sub
                 End If
             End If
-            If Melds(CInt(1)).MeldType = MeldTypes.Arun And CardTaken Then
+            If Melds(CInt(SelectedMeld)).MeldType = MeldTypes.Arun And CardTaken Then
                 If PlayingOff Then
                     If LayEmOffRunP(CInt(SelectedMeld)) Then Exit Sub
                 End If

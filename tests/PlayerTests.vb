@@ -98,6 +98,26 @@ Public Class PlayerTests
     End Sub
 
     <Fact>
+    Public Sub TwoOfTheThreeSetsOfRoundFourDoNotLetTheDiscardThrough()
+        Using T As New TableFixture
+            My.MySettings.Default.Gamesaved = True
+            My.MySettings.Default.Roundnumber = 3
+            T.Table.LoadToolStripMenuItem.PerformClick()
+            Assert.Equal(4, My.MySettings.Default.Roundnumber)
+            T.GiveTo(WH.WHP, 6, 19, 32, 9, 22, 35)
+            T.Table.CmdDiscard.PerformClick()
+            TableFixture.Meld(8, 6, 19, 32)
+            TableFixture.Meld(9, 9, 22, 35)
+            Dim Thrown As Integer = TableFixture.Hand().First()
+            T.Answer("OK")
+            TableFixture.ClickOn(Cds(Thrown), MouseButtons.Right)
+            Assert.Equal(0, T.Unanswered)
+            Assert.Equal(WH.WHP, Cards(Thrown).Pos)
+            Assert.True(T.Table.CmdTakeBack.Visible)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub FourRaisedCardsOfASuitInSequenceMeldARun()
         Using T As New TableFixture
             My.MySettings.Default.Gamesaved = True

@@ -58,6 +58,79 @@ Public Class RoundTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A seat lays the contract of its round that its jokers complete: two pairs with two jokers,
+    ''' a run and two sets found in the second suit tried, a gap in a run, runs of three. Held is
+    ''' West's whole hand; Laid is the number of cards in each of West's contract melds.
+    ''' </summary>
+    <Theory>
+    <InlineData(1, "4 17 8 21 105 106 40 38", "3 3", 0)>
+    <InlineData(5, "5 6 7 8 58 14 15 16 17 21 34 12 25 51 105 106", "4 3 3", 2)>
+    <InlineData(6, "31 32 34 14 15 16 12 25 105 106 107", "4 4 3", 0)>
+    <InlineData(7, "14 15 16 31 32 33 47 48 49 105 106 107", "4 4 4", 0)>
+    <InlineData(7, "14 15 16 31 32 33 34 47 48 49 50 105", "4 4 4", 0)>
+    Public Sub ASeatMakesTheContractThatItsJokersComplete(ByVal Round As Integer, ByVal Held As String, ByVal Laid As String, ByVal JokersKept As Integer)
+        Using T As New TableFixture
+            T.DealToPlayer()
+            My.MySettings.Default.Roundnumber = Round
+            T.Holds(WH.WHW, Held.Split(" "c).Select(AddressOf Integer.Parse).ToArray())
+            T.Run("MakeContract" & Round & "Bots", WH.WHW)
+            Assert.True(CType(T.Field("ContractMade"), Boolean())(1))
+            Assert.Equal(Laid, String.Join(" ", Melds.Skip(1).Take(3).Where(Function(M) M.Made).Select(Function(M) M.NCM)))
+            Assert.Equal(JokersKept, TableFixture.Hand(WH.WHW).Where(Function(C) C > 104).Count())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ASeatWithoutAJokerLeavesItsRunOfThreeFreeToDiscard()
+        Using T As New TableFixture
+            T.DealToPlayer()
+            My.MySettings.Default.Roundnumber = 3
+            T.Holds(WH.WHW, 14, 15, 16, 8, 38, 43)
+            T.Run("MakeContract3Bots", WH.WHW)
+            Assert.False(CType(T.Field("ContractMade"), Boolean())(1))
+            Assert.DoesNotContain(TableFixture.Hand(WH.WHW), Function(C) Cards(C).NoDiscardPerm)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheRunAndSetChecksCountOnlyTheCardsThatTheSeatHoldsFree()
+        Using T As New TableFixture
+            T.DealToPlayer()
+            ' The Six and Seven of Hearts with the Nine and a joker make a run, but not when North
+            ' holds the Seven.
+            T.GiveTo(WH.WHN, 32)
+            T.Holds(WH.WHW, 31, 34, 105)
+            Assert.False(CBool(T.Run("InBetweenCardPlusJokerCheck", WH.WHW, 1, CInt(Suits.Hearts))))
+            Assert.False(Cards(32).NoDiscardPerm)
+            ' The Two to Five of Hearts in West's first run make no second run with a joker.
+            T.Holds(WH.WHW, 27, 28, 29, 30, 105)
+            T.Run("CheckTheRun", WH.WHW, CByte(1), Suits.Hearts)
+            Assert.False(CBool(T.Run("InBetweenCardPlusJokerCheck", WH.WHW, 2, CInt(Suits.Hearts))))
+            ' A joker already in a set keeps its rank; the free one fills the gap.
+            T.Run("ClearInSetInRun", WH.WHW)
+            T.Holds(WH.WHW, 31, 32, 34, 105, 106)
+            T.Run("AddJokerToSet", WH.WHW, Ranks.King)
+            Assert.True(CBool(T.Run("InBetweenCardPlusJokerCheck", WH.WHW, 1, CInt(Suits.Hearts))))
+            Assert.Equal(Ranks.King, Cards(105).Rank)
+            Assert.Equal(Ranks.Eight, Cards(106).Rank)
+            ' The Seven of Hearts on the pile fills the gap in West's Five, Six and Eight.
+            T.Run("ClearInSetInRun", WH.WHW)
+            T.Holds(WH.WHW, 32)
+            T.Run("AddCardDiscard", 32)
+            T.Holds(WH.WHW, 30, 31, 44, 33, 46)
+            Assert.True(CBool(T.Run("WantDiscardRun2Check", WH.WHW)))
+            ' In round 6 a set takes three cards outside both runs.
+            My.MySettings.Default.Roundnumber = 6
+            T.Holds(WH.WHW, 27, 28, 29, 30, 14, 15, 16, 17, 8, 21)
+            T.Run("CheckTheRun", WH.WHW, CByte(1), Suits.Hearts)
+            T.Run("CheckTheRun", WH.WHW, CByte(2), Suits.Clubs)
+            Assert.False(CBool(T.Run("FinalCheckSets", Ranks.Nine, WH.WHW)))
+            T.Holds(WH.WHW, 27, 28, 29, 30, 14, 15, 16, 17, 8, 21, 47)
+            Assert.True(CBool(T.Run("FinalCheckSets", Ranks.Nine, WH.WHW)))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub AnEmptyStockIsRefilledOnceThenTheRoundIsScored()
         Using T As New TableFixture

@@ -163,14 +163,35 @@ Public Class TableFixture
     Public Sub GiveTo(ByVal Seat As WH, ParamArray Wanted() As Integer)
         For Each W As Integer In Wanted
             If Cards(W).Pos = Seat Then Continue For
-            Dim Out As Integer = Hand(Seat).First(Function(I) Not Wanted.Contains(I))
-            Cards(Out).Pos = Cards(W).Pos
-            If Cards(W).Pos = WH.InDiscard Then DCard(Array.IndexOf(DCard, W)) = Out
-            Cards(W).Pos = Seat
+            Swap(Seat, W, Hand(Seat).First(Function(I) Not Wanted.Contains(I)))
         Next
         Run("SortDeck")
         Run("SortDiscard")
         Run("SortHandAll", Seat)
+    End Sub
+
+    ''' <summary>
+    ''' Arranges a seat's hand to be exactly the cards named: the rest of its hand goes to the
+    ''' stock, and a stock card takes the place of each named card taken from elsewhere.
+    ''' </summary>
+    Public Sub Holds(ByVal Seat As WH, ParamArray Wanted() As Integer)
+        For Each C As Integer In Hand(Seat).Except(Wanted)
+            Cards(C).Pos = WH.InStock
+        Next
+        For Each W As Integer In Wanted.Where(Function(C) Cards(C).Pos <> Seat)
+            Swap(Seat, W, Hand(WH.InStock).First(Function(I) Not Wanted.Contains(I)))
+        Next
+        Run("SortDeck")
+        Run("SortDiscard")
+        Run("SortHandAll", Seat)
+        Run("GetAndDisplayNCH")
+    End Sub
+
+    ''' <summary>Card W goes to the seat and card Out takes W's place.</summary>
+    Private Sub Swap(ByVal Seat As WH, ByVal W As Integer, ByVal Out As Integer)
+        Cards(Out).Pos = Cards(W).Pos
+        If Cards(W).Pos = WH.InDiscard Then DCard(Array.IndexOf(DCard, W)) = Out
+        Cards(W).Pos = Seat
     End Sub
 
     Public ReadOnly Property DCard As Integer()
@@ -187,7 +208,7 @@ Public Class TableFixture
 
     ''' <summary>Calls one of Table's own methods by name.</summary>
     Public Function Run(ByVal Name As String, ParamArray Args() As Object) As Object
-        Return GetType(Table).GetMethod(Name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Table, Args)
+        Return GetType(Table).GetMethod(Name, BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Table, Args)
     End Function
 
     ''' <summary>Reads or sets one of Table's own fields.</summary>
