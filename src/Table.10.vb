@@ -378,10 +378,10 @@ Partial Public Class Table
         End If
         Ra = Ranks.Two
         Do
-            ' The pair check runs before the triple check for each rank, so cards it marks inSet
-            ' are no longer free for the triple check.
-            TwoSameCheck(Who, Ra)
+            ' The triple check runs before the pair check for each rank, so three free cards of a
+            ' rank are all kept as a set.
             ThreeSameCheck(Who, Ra)
+            TwoSameCheck(Who, Ra)
             Ra = Ra + 1
         Loop While Ra <= 13
         ' inSet marks set above are never cleared here and persist for later calls; returns the

@@ -115,7 +115,7 @@ Partial Public Class Table
             Case 1, 4
                 x = DiscardWhatSet(Who)
                 If x > 0 And DisTaken > 0 And Cards(x).Pos = Who Then
-                    If Cards(x).NoDiscard = False Or Cards(x).NoDiscardPerm = False Then
+                    If Cards(x).NoDiscard = False And Cards(x).NoDiscardPerm = False Then
                         ' The bot does not throw a card of the same rank as the one it just took
                         ' from the pile, and falls back to FailSafeDiscard instead.
                         If Not Cards(x).Rank = Cards(DisTaken).Rank Then
@@ -129,7 +129,7 @@ Partial Public Class Table
                     End If
                 Else
                     If x > 0 And Cards(x).Pos = Who Then
-                        If Cards(x).NoDiscard = False Or Cards(x).NoDiscardPerm = False Then
+                        If Cards(x).NoDiscard = False And Cards(x).NoDiscardPerm = False Then
                             DiscardTheCard(Who, x)
                             Exit Sub
                         Else

@@ -526,8 +526,8 @@ Partial Public Class Table
 
         End If
 
-        ' This tier runs only when exactly three jokers are held, one for each pair.
-        If NumJ = 3 Then
+        ' This tier runs only when three or more jokers are held, one for each pair.
+        If NumJ >= 3 Then
             If PerfectGood = False Then
                 ClearInSetInRun(Who)
 

@@ -34,7 +34,7 @@ Partial Public Class Table
         ' pair: held 5, slot i+1 holds 7, and the discard must be 6.
         For i = 1 To 104
             If Cards(i).Pos = Who Then
-                If i > 1 Then
+                If i < 104 Then
                     If Cards(i).Suit = Cards(i + 1).Suit Then
                         If Cards(i).Rank = Cards(i + 1).Rank - 2 Then
                             If Cards(DCard(NCD)).Suit = Cards(i).Suit Then

@@ -4,6 +4,7 @@ Partial Public Class Table
         Dim g As Graphics = e.Graphics
         Dim gb As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.Width, 5), Color.DarkGoldenrod, Color.Goldenrod)
         g.FillRectangle(gb, Me.ClientRectangle)
+        gb.Dispose()
 
         ' This green band from Y 170 to 470 is drawn after the gradient so it stays on top. The
         ' meld labels sit at its top edge.

@@ -316,10 +316,9 @@ Partial Public Class Table
 
         Do Until HoldCard
             Randomize()
-            ' Rnd() is in [0, 1), so CInt rounds the product to 0..108 (107.6 becomes 108). Index
-            ' 0 is rejected so only cards 1..108 are drawn, and the loop keeps trying until it
-            ' hits a card still in the stock.
-            Card = CInt(Rnd() * 108)
+            ' Rnd() is in [0, 1), so Int(Rnd() * 108) + 1 gives each of the cards 1..108 the same
+            ' chance, and the loop keeps trying until it hits a card still in the stock.
+            Card = Int(Rnd() * 108) + 1
 
             If Card = 0 Then Continue Do
             If Cards(Card).Pos = WH.InStock Then

@@ -434,7 +434,7 @@ Partial Public Class Table
                     Cds(Card).Location = New Point(472, 54) : Cds(Card).BringToFront()
                 Case WH.Left
                     Cds(Card).Location = New Point(350, 141) : Cds(Card).BringToFront() : PauseIt()
-                    Cds(Card).Location = New Point(350, 54) : Cds(Card).BringToFront()
+                    Cds(Card).Location = New Point(472, 54) : Cds(Card).BringToFront()
                 Case WH.WHP
                     Cds(Card).Location = New Point(420, 200) : Cds(Card).BringToFront() : PauseIt()
                     Cds(Card).Location = New Point(472, 54) : Cds(Card).BringToFront()

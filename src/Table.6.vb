@@ -463,7 +463,7 @@ Partial Public Class Table
             PauseIt()
             Cds(IX).Location = New Point(630, 210)
             Cds(IX).BringToFront()
-            PlayCardDeal()
+            PauseIt()
             Cds(IX).Location = New Point(680, 60)
             Cds(IX).BringToFront()
         End If

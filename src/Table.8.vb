@@ -385,8 +385,8 @@ Partial Public Class Table
         End If
         TSRndDetails.Text = "Contract 2 Runs 4 - 1 Set 3."
 
-      ' Round 7: every slot is a run. South's meld tooltip here is literal text rather than a
-      ' settings message.
+      ' Round 7: every slot is a run. South's meld tooltip before the contract is literal text
+      ' rather than a settings message.
       Case 6  'West   Runs 4, 4, 4
         For I As Byte = 1 To 12
           Melds(I).MeldType = MeldTypes.Arun
@@ -394,6 +394,7 @@ Partial Public Class Table
 
         MeldLbl(2).BackColor = Color.Cyan
         MeldLbl(1).BackColor = Color.Cyan
+        MeldLbl(3).BackColor = Color.Cyan
         MeldLbl(1).Text = "Run-W"
         MeldLbl(2).Text = "Run-W"
         MeldLbl(3).Text = "Run-W"
@@ -432,6 +433,9 @@ Partial Public Class Table
           ToolTip1.SetToolTip(MeldLbl(8), "Click to Meld Run with 4 cards raised - after contract to lay off cards raised.")
           ToolTip1.SetToolTip(MeldLbl(9), "Click to Meld Run with 4 cards raised - after contract to lay off cards raised.")
         Else
+          ToolTip1.SetToolTip(MeldLbl(7), My.Settings.MsgLayOffContractMsg)
+          ToolTip1.SetToolTip(MeldLbl(8), My.Settings.MsgLayOffContractMsg)
+          ToolTip1.SetToolTip(MeldLbl(9), My.Settings.MsgLayOffContractMsg)
         End If
         TSRndDetails.Text = "Contract: 3 Runs of 4."
 
