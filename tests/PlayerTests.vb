@@ -100,10 +100,7 @@ Public Class PlayerTests
     <Fact>
     Public Sub TwoOfTheThreeSetsOfRoundFourDoNotLetTheDiscardThrough()
         Using T As New TableFixture
-            My.MySettings.Default.Gamesaved = True
-            My.MySettings.Default.Roundnumber = 3
-            T.Table.LoadToolStripMenuItem.PerformClick()
-            Assert.Equal(4, My.MySettings.Default.Roundnumber)
+            T.LoadRound(4)
             T.GiveTo(WH.WHP, 6, 19, 32, 9, 22, 35)
             T.Table.CmdDiscard.PerformClick()
             TableFixture.Meld(8, 6, 19, 32)
@@ -120,10 +117,7 @@ Public Class PlayerTests
     <Fact>
     Public Sub FourRaisedCardsOfASuitInSequenceMeldARun()
         Using T As New TableFixture
-            My.MySettings.Default.Gamesaved = True
-            My.MySettings.Default.Roundnumber = 1
-            T.Table.LoadToolStripMenuItem.PerformClick()
-            Assert.Equal(2, My.MySettings.Default.Roundnumber)
+            T.LoadRound(2)
             T.GiveTo(WH.WHP, 30, 31, 32, 34)
             T.Table.CmdDiscard.PerformClick()
             TableFixture.Meld(7, 30, 31, 32, 34)

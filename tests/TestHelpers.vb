@@ -48,6 +48,14 @@ Public Class TableFixture
         Start()
     End Sub
 
+    ''' <summary>Loads a saved game that goes on at the given round, as the Game menu does.</summary>
+    Public Sub LoadRound(ByVal Round As Integer)
+        My.MySettings.Default.Gamesaved = True
+        My.MySettings.Default.Roundnumber = Round - 1
+        Table.LoadToolStripMenuItem.PerformClick()
+        Assert.Equal(Round, My.MySettings.Default.Roundnumber)
+    End Sub
+
     ''' <summary>Moves every stock card onto the discard pile through the table's own code.</summary>
     Public Sub EmptyTheStock()
         For Each C As Integer In Hand(WH.InStock)
