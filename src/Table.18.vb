@@ -961,8 +961,9 @@ Partial Public Class Table
 
         WantDiscardRun2Check = False
 
-        ' ReDim without Preserve drops any earlier contents and gives slots 0 to NCH(Who), which
-        ' the hand's cards fill from slot 1.
+        ' NCH is counted afresh, and ReDim without Preserve drops any earlier contents and gives
+        ' slots 0 to NCH(Who), which the hand's cards fill from slot 1.
+        Call GetAndDisplayNCH()
         ReDim CardsBots(NCH(Who))
         For I = 1 To 108
             If Cards(I).Pos = Who Then
