@@ -139,6 +139,12 @@ Partial Public Class Table
             ' Totals and round come from settings before SetItUp and SetUpNewHand deal the hand.
             LblToRnd.Text = "To Round: " & CStr(My.Settings.Roundnumber)
             ' The saved totals stand in for the rounds already played, so the totals go on from them.
+            ' Round points of a game finished before the load are cleared first.
+            For i As Integer = 0 To 3
+                For ii As Integer = 1 To 7
+                    Points(i, ii) = 0
+                Next ii
+            Next i
             Points(0, My.Settings.Roundnumber) = My.Settings.TSP
             Points(1, My.Settings.Roundnumber) = My.Settings.TSW
             Points(2, My.Settings.Roundnumber) = My.Settings.TSN

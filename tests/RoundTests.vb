@@ -132,6 +132,20 @@ Public Class RoundTests
     End Sub
 
     <Fact>
+    Public Sub AGameLoadedAfterAFinishedGameGoesOnFromItsOwnTotals()
+        Using T As New TableFixture
+            T.LoadRound(7)
+            T.RunOutOfStockTwice()
+            Assert.Equal("New Game", T.Table.NextRound.Text)
+            My.MySettings.Default.TSW = 100
+            T.LoadRound(3)
+            Dim West As Integer = HandPoints(WH.WHW)
+            T.RunOutOfStockTwice()
+            Assert.Equal(100 + West, My.MySettings.Default.TSW)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AnEmptyStockIsRefilledOnceThenTheRoundIsScored()
         Using T As New TableFixture
             T.DealToPlayer()
