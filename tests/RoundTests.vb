@@ -207,14 +207,11 @@ Public Class RoundTests
         Using T As New TableFixture
             Dim Won As Long = My.MySettings.Default.NGWP
             For Each Tie As Boolean In {False, True}
-                My.MySettings.Default.Gamesaved = True
-                My.MySettings.Default.Roundnumber = 6
                 My.MySettings.Default.TSP = 0
                 My.MySettings.Default.TSW = If(Tie, 0, 1000)
                 My.MySettings.Default.TSN = 1000
                 My.MySettings.Default.TSE = 1000
-                T.Table.LoadToolStripMenuItem.PerformClick()
-                Assert.Equal(7, My.MySettings.Default.Roundnumber)
+                T.LoadRound(7)
                 For Each C As Integer In TableFixture.Hand(WH.WHP).Concat(TableFixture.Hand(WH.WHW))
                     Cards(C).Pos = WH.InStock
                 Next
