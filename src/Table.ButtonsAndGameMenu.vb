@@ -186,17 +186,17 @@ Partial Public Class Table
     Private Sub Table_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Set only by the Exit menu path, so the user is not asked twice.
         If AlreadyExited Then Return
-        Dim intkey As MsgBoxResult
-        intkey = MsgBox(My.Settings.Pname & " do you really wish to close the whole program?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Confirm closure")
-        If intkey = MsgBoxResult.Yes Then 'confirm exit
+        Dim Reply As MsgBoxResult
+        Reply = MsgBox(My.Settings.Pname & " do you really wish to close the whole program?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Confirm closure")
+        If Reply = MsgBoxResult.Yes Then 'confirm exit
             Me.Dispose()
             Me.Close() : Application.Exit()
-        ElseIf intkey = MsgBoxResult.No Then  'Keep working.
+        ElseIf Reply = MsgBoxResult.No Then  'Keep working.
             ' Cancelling the close keeps the form and the game open.
             e.Cancel = True
         End If
     End Sub
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Table_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The registration dialog is modal and runs before the table is set up.
         If Not My.Settings.Registered Then
             Dim Reg As New Register
@@ -279,7 +279,7 @@ Partial Public Class Table
     End Sub
     Private Sub SortMeldsRun(ByVal MIndex As MeldsNum)
         Dim B As Integer
-        Dim CardX As Integer = 195
+        Dim CardY As Integer = 195
         Dim C As Integer = 0
         Dim Cnt As Integer
         Dim counter As Integer
@@ -330,18 +330,18 @@ Partial Public Class Table
         ' the sort above.
         For B = 1 To UBound(IsTheCards)
             If B = 1 Then Melds(MIndex).TCRank = Cards(IsTheCards(B)).Rank
-            Cds(IsTheCards(B)).Top = CardX
+            Cds(IsTheCards(B)).Top = CardY
             Cds(IsTheCards(B)).Left = C
             Cds(IsTheCards(B)).Image = Cards(IsTheCards(B)).Img
             Cds(IsTheCards(B)).BringToFront()
             Cds(IsTheCards(B)).Enabled = False 'New way to show that you have already made a meld
-            CardX += 15
+            CardY += 15
             If B = UBound(IsTheCards) Then Melds(MIndex).BCRank = Cards(IsTheCards(B)).Rank
         Next
     End Sub
     Private Sub SortMeldsSet(ByVal MIndex As MeldsNum)
         Dim C As Integer
-        Dim CardX As Integer = 195
+        Dim CardY As Integer = 195
         Dim TheMeld As MeldsNum
         Select Case MIndex
             Case MeldsNum.Meld1 : C = 0
@@ -364,9 +364,9 @@ Partial Public Class Table
             If Cards(D).InMeld(MIndex) And Cards(D).Pos = WH.InMeld Then
                 Cds(D).Left = C
                 Cds(D).BringToFront()
-                Cds(D).Top = CardX
+                Cds(D).Top = CardY
                 Cds(D).Enabled = False 'New way to show that you have already made a meld
-                CardX += 15
+                CardY += 15
             End If
         Next
     End Sub

@@ -499,9 +499,9 @@ Partial Class Table
 
         If Tst2 Then
             For KK = 1 To 104
-                Dim Picard1 As Boolean
-                Picard1 = (Cards(KK).Pos = Who And Cards(KK).InRun = False And Cards(KK).inSet = False)
-                If Picard1 Then
+                Dim PicCard1 As Boolean
+                PicCard1 = (Cards(KK).Pos = Who And Cards(KK).InRun = False And Cards(KK).inSet = False)
+                If PicCard1 Then
                     Dim PicCard2 As Boolean
                     PicCard2 = (Cards(KK).Suit = St)
                     If PicCard2 Then

@@ -94,7 +94,6 @@ Partial Public Class Table
         Dim JR As Integer
         Dim Qu As Integer
         Dim KI As Integer
-        Dim AC As Integer
         Dim TE As Integer
         Dim NI As Integer
         Dim EI As Integer
@@ -104,7 +103,7 @@ Partial Public Class Table
         Dim FO As Integer
         Dim TH As Integer
         Dim TT As Integer
-        Dim [ON] As Integer
+        Dim AC As Integer
         Dim ST As Integer
 
         SortHandAll(Who)
@@ -120,16 +119,16 @@ Partial Public Class Table
         NoDiscardCheck(Who)
         ' Highest rank first, Ace counted high: the first unprotected held card of the highest
         ' rank present is discarded.
-        For [ON] = 1 To 108
-            If Cards([ON]).Pos = Who Then
-                If Cards([ON]).NoDiscard = False Then
-                    If Cards([ON]).Rank = Ranks.Ace Then
-                        DiscardTheCard(Who, [ON])
+        For AC = 1 To 108
+            If Cards(AC).Pos = Who Then
+                If Cards(AC).NoDiscard = False Then
+                    If Cards(AC).Rank = Ranks.Ace Then
+                        DiscardTheCard(Who, AC)
                         Exit Sub
                     End If
                 End If
             End If
-        Next [ON]
+        Next AC
 
         For KI = 1 To 108
             If Cards(KI).Pos = Who Then
@@ -397,10 +396,10 @@ Partial Public Class Table
     End Function
     Private Function HasRunsContractCheck(ByVal Who As WH) As Boolean
         Dim R As Integer
-        Dim RankBeg1 As Suits
-        Dim RankBeg2 As Suits
+        Dim RunSuit1 As Suits
+        Dim RunSuit2 As Suits
 
-        RankBeg2 = Suits.NoSuit
+        RunSuit2 = Suits.NoSuit
         HasRunsContractCheck = False
         If HandWon = True Or GameWon = True Then
             Exit Function
@@ -408,62 +407,62 @@ Partial Public Class Table
         ' Only rounds 2, 5 and 6 are checked; any other round returns False.
         Select Case My.Settings.Roundnumber
             Case 2, 5
-                RankBeg1 = Suits.NoSuit
+                RunSuit1 = Suits.NoSuit
 
-                RankBeg1 = Suits.Diamonds
+                RunSuit1 = Suits.Diamonds
 
                 Do
 
                     ' Tries each suit value from Diamonds up to 7 for run slot 1; a success is
                     ' recorded in HasRun.
-                    CheckTheRun(Who, 1, RankBeg1)
-                    RankBeg1 = RankBeg1 + 1
-                Loop While RankBeg1 <= 7
+                    CheckTheRun(Who, 1, RunSuit1)
+                    RunSuit1 = RunSuit1 + 1
+                Loop While RunSuit1 <= 7
                 If HasRun(Who, 1) = True Then
                     HasRunsContractCheck = True
                     Exit Function
                 End If
-                RankBeg2 = Suits.Diamonds
+                RunSuit2 = Suits.Diamonds
                 Do
                     ' Without a full run, a run in slot 2 built with the help of a joker also
                     ' satisfies the round.
-                    If InBetweenCardPlusJokerCheck(Who, 2, RankBeg2) = True Then
+                    If InBetweenCardPlusJokerCheck(Who, 2, RunSuit2) = True Then
                         HasRunsContractCheck = True
                         Exit Function
                     End If
-                    RankBeg2 = RankBeg2 + 1
-                Loop While RankBeg2 <= 7
+                    RunSuit2 = RunSuit2 + 1
+                Loop While RunSuit2 <= 7
             Case 6
-                RankBeg1 = Suits.NoSuit
+                RunSuit1 = Suits.NoSuit
 
-                RankBeg1 = Suits.Diamonds
+                RunSuit1 = Suits.Diamonds
 
                 Do
-                    CheckTheRun(Who, 1, RankBeg1)
-                    RankBeg1 = RankBeg1 + 1
-                Loop While RankBeg1 <= 7
-                RankBeg1 = Suits.Diamonds
+                    CheckTheRun(Who, 1, RunSuit1)
+                    RunSuit1 = RunSuit1 + 1
+                Loop While RunSuit1 <= 7
+                RunSuit1 = Suits.Diamonds
                 Do
-                    CheckTheRun(Who, 2, RankBeg1)
-                    RankBeg1 = RankBeg1 + 1
-                Loop While RankBeg1 <= 7
+                    CheckTheRun(Who, 2, RunSuit1)
+                    RunSuit1 = RunSuit1 + 1
+                Loop While RunSuit1 <= 7
                 ' Round 6 needs two runs: either both full runs, or one full run plus a
                 ' joker-assisted run in slot 3.
                 If HasRun(Who, 1) = True And HasRun(Who, 2) = True Then
                     HasRunsContractCheck = True
                     Exit Function
                 End If
-                RankBeg2 = Suits.Diamonds
+                RunSuit2 = Suits.Diamonds
                 Do
-                    If InBetweenCardPlusJokerCheck(Who, 3, RankBeg2) = True Then
+                    If InBetweenCardPlusJokerCheck(Who, 3, RunSuit2) = True Then
                         If HasRun(Who, 1) = True Or HasRun(Who, 2) = True Then
                             HasRunsContractCheck = True
                             Exit Function
                         End If
 
                     End If
-                    RankBeg2 = RankBeg2 + 1
-                Loop While RankBeg2 <= 7
+                    RunSuit2 = RunSuit2 + 1
+                Loop While RunSuit2 <= 7
         End Select
     End Function
     ''' <summary>

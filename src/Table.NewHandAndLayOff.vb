@@ -397,7 +397,7 @@ Partial Public Class Table
                                 Cards(N).Rank = 0
                             End If
 
-                            PrintBotsLabel(Who, Msg5 & Cards(N).DisplayName)
+                            PrintBotsLabel(Who, MsgLayingOff & Cards(N).DisplayName)
                             AddOneToMeld(Who, CType(I, MeldsNum), N)
                             PauseIt()
                             AnyWinner(Who)
@@ -422,7 +422,7 @@ Partial Public Class Table
                                 Cards(N).Rank = 0
                             End If
 
-                            PrintBotsLabel(Who, Msg5 & Cards(N).DisplayName)
+                            PrintBotsLabel(Who, MsgLayingOff & Cards(N).DisplayName)
                             AddOneToMeld(Who, CType(I, MeldsNum), N)
                             PauseIt()
                             AnyWinner(Who)
@@ -443,7 +443,7 @@ Partial Public Class Table
 
                         If CType(Cards(N).Rank, Integer) = CType(Melds(I).TCRank, Integer) - 1 Then
                             If Cards(N).Suit = Melds(I).Suit Then
-                                PrintBotsLabel(Who, Msg5 & Cards(N).DisplayName)
+                                PrintBotsLabel(Who, MsgLayingOff & Cards(N).DisplayName)
                                 AddOneToMeld(Who, CType(I, MeldsNum), N)
                                 AnyWinner(Who)
                                 If GameWon Or HandWon Then Exit Sub
@@ -460,7 +460,7 @@ Partial Public Class Table
                     If Cards(N).Pos = Who Then
                         If CType(Cards(N).Rank, Integer) = CType(Melds(I).TCRank, Integer) - 1 Then
                             If Cards(N).Suit = Melds(I).Suit Then
-                                PrintBotsLabel(Who, Msg5 & Cards(N).DisplayName)
+                                PrintBotsLabel(Who, MsgLayingOff & Cards(N).DisplayName)
                                 AddOneToMeld(Who, CType(I, MeldsNum), N)
                                 AnyWinner(Who)
                                 If GameWon Or HandWon Then Exit Sub
@@ -477,7 +477,7 @@ Partial Public Class Table
                     If Cards(N).Pos = Who Then
                         If CType(Cards(N).Rank, Integer) = CType(Melds(I).BCRank, Integer) + 1 Then
                             If Cards(N).Suit = Melds(I).Suit Then
-                                PrintBotsLabel(Who, Msg5 & Cards(N).DisplayName)
+                                PrintBotsLabel(Who, MsgLayingOff & Cards(N).DisplayName)
                                 AddOneToMeld(Who, CType(I, MeldsNum), N)
                                 AnyWinner(Who)
                                 If GameWon Or HandWon Then Exit Sub
@@ -495,7 +495,7 @@ Partial Public Class Table
                     If Cards(N).Pos = Who Then
                         If CType(Cards(N).Rank, Integer) = CType(Melds(I).TCRank, Integer) - 1 Then
                             If Cards(N).Suit = Melds(I).Suit Then
-                                PrintBotsLabel(Who, Msg5 & Cards(N).DisplayName)
+                                PrintBotsLabel(Who, MsgLayingOff & Cards(N).DisplayName)
                                 AddOneToMeld(Who, CType(I, MeldsNum), N)
                                 AnyWinner(Who)
                                 If GameWon Or HandWon Then Exit Sub
@@ -513,7 +513,7 @@ Partial Public Class Table
                     If Cards(N).Pos = Who Then
                         Cards(N).Rank = Melds(I).Rank
                         Cards(N).Suit = Suits.NoSuit
-                        PrintBotsLabel(Who, Msg5 & Cards(N).DisplayName)
+                        PrintBotsLabel(Who, MsgLayingOff & Cards(N).DisplayName)
                         AddOneToMeld(Who, CType(I, MeldsNum), N)
                         AnyWinner(Who)
                         If GameWon Or HandWon Then Exit Sub

@@ -7,18 +7,17 @@ Partial Public Class Table
     ''' must accept index 108. If Who holds no cards, nothing is moved and nothing is shown.
     ''' </summary>
     Private Sub SortHandAll(ByVal Who As WH)
-        ' Despite its name, ClubX is the y coordinate shared by all three face-down rows. Only the
-        ' starting x differs between those rows.
-        Dim ClubX As Integer = 44
+        ' The y coordinate shared by all three face-down rows. Only the starting x differs between
+        ' those rows.
+        Dim RowY As Integer = 44
         ' Starting x of the face-down row for WH.WHE.
-        Dim DiamondsX As Integer = 156
+        Dim EastX As Integer = 156
         ' Starting x of the face-down row for WH.WHN. It begins at the left edge.
-        Dim SpadeX As Integer = 0
+        Dim NorthX As Integer = 0
         ' Starting x of the face-down row for WH.WHW.
-        Dim HeartsX As Integer = 320
-        ' Despite its name, BlankY is the x coordinate of the next face-up card. Every face-up
-        ' card sits at y = 512.
-        Dim BlankY As Integer = 90
+        Dim WestX As Integer = 320
+        ' The x coordinate of the next face-up card. Every face-up card sits at y = 512.
+        Dim HandX As Integer = 90
         Select Case Who
             Case WH.WHN
                 ' Cards are laid out in index order. Each card is brought to the front as it is
@@ -26,13 +25,13 @@ Partial Public Class Table
                 For n As Integer = 1 To 108
                     If Cards(n).Pos = Who Then
                         Cds(n).Image = My.Resources.Back1
-                        Cds(n).Location = New Point(SpadeX, ClubX)
+                        Cds(n).Location = New Point(NorthX, RowY)
                         Cds(n).BringToFront()
                         ' The control keeps its index into Cards and Cds in Tag.
                         Cds(n).Tag = n
                         ' Each card is offset by only 3 pixels, so the row stays compact. For
                         ' example, 11 cards starting at x = 0 end with the last card at x = 30.
-                        SpadeX += 3
+                        NorthX += 3
                     End If
                 Next
             Case WH.WHE
@@ -41,20 +40,20 @@ Partial Public Class Table
                         ' These cases never set Visible, so a face-down card shows only if it was
                         ' already visible.
                         Cds(n).Image = My.Resources.Back1
-                        Cds(n).Location = New Point(DiamondsX, ClubX)
+                        Cds(n).Location = New Point(EastX, RowY)
                         Cds(n).BringToFront()
                         Cds(n).Tag = n
-                        DiamondsX += 3
+                        EastX += 3
                     End If
                 Next
             Case WH.WHW
                 For n As Integer = 1 To 108
                     If Cards(n).Pos = Who Then
                         Cds(n).Image = My.Resources.Back1
-                        Cds(n).Location = New Point(HeartsX, ClubX)
+                        Cds(n).Location = New Point(WestX, RowY)
                         Cds(n).BringToFront()
                         Cds(n).Tag = n
-                        HeartsX += 3
+                        WestX += 3
                     End If
                 Next
             Case WH.WHP
@@ -65,13 +64,13 @@ Partial Public Class Table
                         If Cards(Counter).Pos = Who Then
                             Cds(Counter).Image = Cards(Counter).Img
                             Cds(Counter).Visible = True
-                            Cds(Counter).Location = New Point(BlankY, 512)
+                            Cds(Counter).Location = New Point(HandX, 512)
                             Cds(Counter).BringToFront()
                             Cds(Counter).Tag = Counter
                             ' Face-up cards step 28 pixels apart, so part of each card stays
                             ' visible under the next. For example, 13 cards starting at x = 90 put
                             ' the last card at 90 + 12 × 28 = 426.
-                            BlankY += 28
+                            HandX += 28
                             ' This only ever enables a card and gives it the hand cursor. When
                             ' Turn(Who) is False, a card keeps whatever Enabled and Cursor state
                             ' it already had.
@@ -84,17 +83,17 @@ Partial Public Class Table
                 Else
                     ' Grouped layout uses one full pass over all 108 cards per rank, from Two up
                     ' to Joker. The pass order is the left-to-right order on screen. Within a
-                    ' rank, cards keep index order. BlankY carries over from pass to pass, so the
+                    ' rank, cards keep index order. HandX carries over from pass to pass, so the
                     ' groups sit end to end with no gap.
                     For n As Integer = 1 To 108
                         If Cards(n).Pos = Who Then
                             If Cards(n).Rank = Ranks.Two Then
                                 Cds(n).Image = Cards(n).Img
                                 Cds(n).Visible = True
-                                Cds(n).Location = New Point(BlankY, 512)
+                                Cds(n).Location = New Point(HandX, 512)
                                 Cds(n).BringToFront()
                                 Cds(n).Tag = n
-                                BlankY += 28
+                                HandX += 28
                                 ' This is the same rule as in the ungrouped layout: cards are
                                 ' enabled only when it is this player's turn and are never
                                 ' disabled here.
@@ -110,10 +109,10 @@ Partial Public Class Table
                             If Cards(n).Rank = Ranks.Three Then
                                 Cds(n).Image = Cards(n).Img
                                 Cds(n).Visible = True
-                                Cds(n).Location = New Point(BlankY, 512)
+                                Cds(n).Location = New Point(HandX, 512)
                                 Cds(n).BringToFront()
                                 Cds(n).Tag = n
-                                BlankY += 28
+                                HandX += 28
                                 If Turn(Who) = True Then
                                     Cds(n).Cursor = Cursors.Hand
                                     Cds(n).Enabled = True
@@ -126,10 +125,10 @@ Partial Public Class Table
                             If Cards(n).Rank = Ranks.Four Then
                                 Cds(n).Image = Cards(n).Img
                                 Cds(n).Visible = True
-                                Cds(n).Location = New Point(BlankY, 512)
+                                Cds(n).Location = New Point(HandX, 512)
                                 Cds(n).BringToFront()
                                 Cds(n).Tag = n
-                                BlankY += 28
+                                HandX += 28
                                 If Turn(Who) = True Then
                                     Cds(n).Cursor = Cursors.Hand
                                     Cds(n).Enabled = True
@@ -142,10 +141,10 @@ Partial Public Class Table
                             If Cards(Counter).Rank = Ranks.Five Then
                                 Cds(Counter).Image = Cards(Counter).Img
                                 Cds(Counter).Visible = True
-                                Cds(Counter).Location = New Point(BlankY, 512)
+                                Cds(Counter).Location = New Point(HandX, 512)
                                 Cds(Counter).BringToFront()
                                 Cds(Counter).Tag = Counter
-                                BlankY += 28
+                                HandX += 28
                                 If Turn(Who) = True Then
                                     Cds(Counter).Cursor = Cursors.Hand
                                     Cds(Counter).Enabled = True
@@ -160,10 +159,10 @@ Partial Public Class Table
                             If Cards(Counter).Rank = Ranks.Six Then
                                 Cds(Counter).Image = Cards(Counter).Img
                                 Cds(Counter).Visible = True
-                                Cds(Counter).Location = New Point(BlankY, 512)
+                                Cds(Counter).Location = New Point(HandX, 512)
                                 Cds(Counter).BringToFront()
                                 Cds(Counter).Tag = Counter
-                                BlankY += 28
+                                HandX += 28
                                 If Turn(Who) = True Then
                                     Cds(Counter).Cursor = Cursors.Hand
                                     Cds(Counter).Enabled = True
@@ -176,10 +175,10 @@ Partial Public Class Table
                             If Cards(Counter).Rank = Ranks.Seven Then
                                 Cds(Counter).Image = Cards(Counter).Img
                                 Cds(Counter).Visible = True
-                                Cds(Counter).Location = New Point(BlankY, 512)
+                                Cds(Counter).Location = New Point(HandX, 512)
                                 Cds(Counter).BringToFront()
                                 Cds(Counter).Tag = Counter
-                                BlankY += 28
+                                HandX += 28
                                 If Turn(Who) = True Then
                                     Cds(Counter).Cursor = Cursors.Hand
                                     Cds(Counter).Enabled = True
@@ -192,10 +191,10 @@ Partial Public Class Table
                             If Cards(Counter).Rank = Ranks.Eight Then
                                 Cds(Counter).Image = Cards(Counter).Img
                                 Cds(Counter).Visible = True
-                                Cds(Counter).Location = New Point(BlankY, 512)
+                                Cds(Counter).Location = New Point(HandX, 512)
                                 Cds(Counter).BringToFront()
                                 Cds(Counter).Tag = Counter
-                                BlankY += 28
+                                HandX += 28
                                 If Turn(Who) = True Then
                                     Cds(Counter).Cursor = Cursors.Hand
                                     Cds(Counter).Enabled = True
@@ -208,10 +207,10 @@ Partial Public Class Table
                             If Cards(Counter).Rank = Ranks.Nine Then
                                 Cds(Counter).Image = Cards(Counter).Img
                                 Cds(Counter).Visible = True
-                                Cds(Counter).Location = New Point(BlankY, 512)
+                                Cds(Counter).Location = New Point(HandX, 512)
                                 Cds(Counter).BringToFront()
                                 Cds(Counter).Tag = Counter
-                                BlankY += 28
+                                HandX += 28
                                 If Turn(Who) = True Then
                                     Cds(Counter).Cursor = Cursors.Hand
                                     Cds(Counter).Enabled = True
@@ -224,10 +223,10 @@ Partial Public Class Table
                             If Cards(Counter).Rank = Ranks.Ten Then
                                 Cds(Counter).Image = Cards(Counter).Img
                                 Cds(Counter).Visible = True
-                                Cds(Counter).Location = New Point(BlankY, 512)
+                                Cds(Counter).Location = New Point(HandX, 512)
                                 Cds(Counter).BringToFront()
                                 Cds(Counter).Tag = Counter
-                                BlankY += 28
+                                HandX += 28
                                 If Turn(Who) = True Then
                                     Cds(Counter).Cursor = Cursors.Hand
                                     Cds(Counter).Enabled = True
@@ -240,10 +239,10 @@ Partial Public Class Table
                             If Cards(Counter).Rank = Ranks.Jack Then
                                 Cds(Counter).Image = Cards(Counter).Img
                                 Cds(Counter).Visible = True
-                                Cds(Counter).Location = New Point(BlankY, 512)
+                                Cds(Counter).Location = New Point(HandX, 512)
                                 Cds(Counter).BringToFront()
                                 Cds(Counter).Tag = Counter
-                                BlankY += 28
+                                HandX += 28
                                 If Turn(Who) = True Then
                                     Cds(Counter).Cursor = Cursors.Hand
                                     Cds(Counter).Enabled = True
@@ -256,10 +255,10 @@ Partial Public Class Table
                             If Cards(Counter).Rank = Ranks.Queen Then
                                 Cds(Counter).Image = Cards(Counter).Img
                                 Cds(Counter).Visible = True
-                                Cds(Counter).Location = New Point(BlankY, 512)
+                                Cds(Counter).Location = New Point(HandX, 512)
                                 Cds(Counter).BringToFront()
                                 Cds(Counter).Tag = Counter
-                                BlankY += 28
+                                HandX += 28
                                 If Turn(Who) = True Then
                                     Cds(Counter).Cursor = Cursors.Hand
                                     Cds(Counter).Enabled = True
@@ -272,10 +271,10 @@ Partial Public Class Table
                             If Cards(Counter).Rank = Ranks.King Then
                                 Cds(Counter).Image = Cards(Counter).Img
                                 Cds(Counter).Visible = True
-                                Cds(Counter).Location = New Point(BlankY, 512)
+                                Cds(Counter).Location = New Point(HandX, 512)
                                 Cds(Counter).BringToFront()
                                 Cds(Counter).Tag = Counter
-                                BlankY += 28
+                                HandX += 28
                                 If Turn(Who) = True Then
                                     Cds(Counter).Cursor = Cursors.Hand
                                     Cds(Counter).Enabled = True
@@ -289,10 +288,10 @@ Partial Public Class Table
                             If Cards(Counter).Rank = Ranks.Ace Then
                                 Cds(Counter).Image = Cards(Counter).Img
                                 Cds(Counter).Visible = True
-                                Cds(Counter).Location = New Point(BlankY, 512)
+                                Cds(Counter).Location = New Point(HandX, 512)
                                 Cds(Counter).BringToFront()
                                 Cds(Counter).Tag = Counter
-                                BlankY += 28
+                                HandX += 28
                                 If Turn(Who) = True Then
                                     Cds(Counter).Cursor = Cursors.Hand
                                     Cds(Counter).Enabled = True
@@ -307,10 +306,10 @@ Partial Public Class Table
                             If Cards(Counter).Rank = Ranks.Joker Then
                                 Cds(Counter).Image = Cards(Counter).Img
                                 Cds(Counter).Visible = True
-                                Cds(Counter).Location = New Point(BlankY, 512)
+                                Cds(Counter).Location = New Point(HandX, 512)
                                 Cds(Counter).BringToFront()
                                 Cds(Counter).Tag = Counter
-                                BlankY += 28
+                                HandX += 28
                                 If Turn(Who) = True Then
                                     Cds(Counter).Cursor = Cursors.Hand
                                     Cds(Counter).Enabled = True

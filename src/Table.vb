@@ -30,7 +30,7 @@ Partial Public Class Table
     ''' The leading space and the two trailing spaces are part of the text, so whatever is joined on
     ''' either side stays separated.
     ''' </summary>
-    Const Msg5 = " is Laying Off  "
+    Const MsgLayingOff = " is Laying Off  "
 
     ''' <summary>
     ''' Each of these four arrays is 4 by 4, indexes 0 to 3 in both directions; the first index has
