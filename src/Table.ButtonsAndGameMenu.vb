@@ -2,11 +2,6 @@ Imports System.Media
 Partial Public Class Table
     Inherits System.Windows.Forms.Form
 
-#Region "Variables"
-
-    Private a As Integer
-#End Region
-
     Private Sub CmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdCancel.Click
         FramJoker.Visible = False
         ' Cancelling puts the chosen card back to a plain Joker with NoSuit and clears the pending
@@ -284,7 +279,6 @@ Partial Public Class Table
         Dim Cnt As Integer
         Dim counter As Integer
         Dim IsTheCards() As Integer
-        Dim MeldNum As Meldsnum
         Dim TheCard As Integer
         Dim TopC As Integer
         Select Case MIndex
@@ -342,7 +336,6 @@ Partial Public Class Table
     Private Sub SortMeldsSet(ByVal MIndex As MeldsNum)
         Dim C As Integer
         Dim CardY As Integer = 195
-        Dim TheMeld As MeldsNum
         Select Case MIndex
             Case MeldsNum.Meld1 : C = 0
             Case MeldsNum.Meld2 : C = 53

@@ -14,25 +14,11 @@ Partial Public Class Table
     ''' </summary>
     Private Sub MakeContract7Bots(ByVal Who As WH)
 
-        Dim A As Integer
-
-        Dim B As Integer
-
         Dim CanMake As Boolean
-
-        Dim I As Integer
-
-        Dim J As Integer
 
         Dim NCJ As Integer
 
         Dim TheSuit As Suits
-
-        Dim X As Integer
-
-        Dim Y As Integer
-
-        Dim Z As Integer
 
         CanMake = False
 

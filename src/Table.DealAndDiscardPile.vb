@@ -1,8 +1,6 @@
 Partial Public Class Table
     Inherits System.Windows.Forms.Form
 
-    Dim d As Integer
-
 #Region "Deal"
 
     Private Sub DealCardWest()

@@ -55,7 +55,6 @@ Partial Public Class Table
     End Sub
 
     Private Sub DiscardTheCard(ByVal Who As WH, ByVal Dis As Integer)
-        Dim ID As New System.Windows.Forms.DialogResult
         Dim PName As String = ""
 
         ' Only the W, N and E seats have a stored name; any other seat leaves PName empty.
@@ -69,7 +68,7 @@ Partial Public Class Table
         ' A player may not go out by discarding, so a hand of one card draws two stock cards
         ' instead and nothing is discarded.
         If NCH(Who) = 1 Then
-            ID = MessageBox.Show(PName & " has only one card left and cannot discard it and is taking two stock cards", "Not allowed to go out on discarding card", MessageBoxButtons.OK, MessageBoxIcon.Information,
+            MessageBox.Show(PName & " has only one card left and cannot discard it and is taking two stock cards", "Not allowed to go out on discarding card", MessageBoxButtons.OK, MessageBoxIcon.Information,
             MessageBoxDefaultButton.Button1)
             TakeTwoDeckCards(Who)
             Exit Sub
@@ -395,7 +394,6 @@ Partial Public Class Table
         Next D
     End Function
     Private Function HasRunsContractCheck(ByVal Who As WH) As Boolean
-        Dim R As Integer
         Dim RunSuit1 As Suits
         Dim RunSuit2 As Suits
 
@@ -407,8 +405,6 @@ Partial Public Class Table
         ' Only rounds 2, 5 and 6 are checked; any other round returns False.
         Select Case My.Settings.Roundnumber
             Case 2, 5
-                RunSuit1 = Suits.NoSuit
-
                 RunSuit1 = Suits.Diamonds
 
                 Do
@@ -433,8 +429,6 @@ Partial Public Class Table
                     RunSuit2 = RunSuit2 + 1
                 Loop While RunSuit2 <= 7
             Case 6
-                RunSuit1 = Suits.NoSuit
-
                 RunSuit1 = Suits.Diamonds
 
                 Do

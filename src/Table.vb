@@ -67,7 +67,6 @@ Partial Public Class Table
     ''' VB gives the upper bound, not the size, so this holds 109 entries, indexes 0 to 108.
     ''' </summary>
     Dim DCard(108) As Integer           ' discarded pile
-    Dim Deals(3) As Boolean
     Dim GameWon As Boolean
     Dim GameStarted As Boolean
     ''' <summary>
