@@ -132,7 +132,7 @@ Partial Public Class Table
             LblNpoints.Text = My.Settings.Nname & " " & My.Settings.TSN
             LblEpoints.Text = My.Settings.Ename & " " & My.Settings.TSE
             ' Totals and round come from settings before SetItUp and SetUpNewHand deal the hand.
-            LblToRnd.Text = "To Round: " & CStr(My.Settings.Roundnumber)
+            LblToRnd.Text = "To Round: " & My.Settings.Roundnumber
             ' The saved totals stand in for the rounds already played, so the totals go on from them.
             ' Round points of a game finished before the load are cleared first.
             For i As Integer = 0 To 3

@@ -84,7 +84,7 @@ Partial Public Class Table
                         If Cards(A).inSet = False Then
                             If A <> DisTaken Then
                                 If Cards(A).NoDiscardPerm = False Then
-                                    DiscardTheCard(Who, CInt(A))
+                                    DiscardTheCard(Who, A)
                                     Exit Sub
                                 End If
                             End If
@@ -102,7 +102,7 @@ Partial Public Class Table
                         If Cards(X).inSet = False Then
                             If X <> DisTaken Then
                                 If Cards(X).NoDiscardPerm = False Then
-                                    DiscardTheCard(Who, CInt(X))
+                                    DiscardTheCard(Who, X)
                                     Exit Sub
                                 End If
                             End If
@@ -120,7 +120,7 @@ Partial Public Class Table
                         If Cards(E).inSet = False Then
                             If E <> DisTaken Then
                                 If Cards(E).NoDiscardPerm = False Then
-                                    DiscardTheCard(Who, CInt(E))
+                                    DiscardTheCard(Who, E)
                                     Exit Sub
                                 End If
                             End If
@@ -138,7 +138,7 @@ Partial Public Class Table
                         If Cards(W).inSet = False Then
                             If W <> DisTaken Then
                                 If Cards(W).NoDiscardPerm = False Then
-                                    DiscardTheCard(Who, CInt(W))
+                                    DiscardTheCard(Who, W)
                                     Exit Sub
                                 End If
                             End If
@@ -155,7 +155,7 @@ Partial Public Class Table
                         If Cards(I).inSet = False Then
                             If I <> DisTaken Then
                                 If Cards(I).NoDiscardPerm = False Then
-                                    DiscardTheCard(Who, CInt(I))
+                                    DiscardTheCard(Who, I)
                                     Exit Sub
                                 End If
                             End If
@@ -172,7 +172,7 @@ Partial Public Class Table
                         If Cards(Q).inSet = False Then
                             If Q <> DisTaken Then
                                 If Cards(Q).NoDiscardPerm = False Then
-                                    DiscardTheCard(Who, CInt(Q))
+                                    DiscardTheCard(Who, Q)
                                     Exit Sub
                                 End If
                             End If
@@ -190,7 +190,7 @@ Partial Public Class Table
                         If Cards(C).inSet = False Then
                             If C <> DisTaken Then
                                 If Cards(C).NoDiscardPerm = False Then
-                                    DiscardTheCard(Who, CInt(C))
+                                    DiscardTheCard(Who, C)
                                     Exit Sub
                                 End If
                             End If
@@ -207,7 +207,7 @@ Partial Public Class Table
                         If Cards(A).inSet = False Then
                             If A <> DisTaken Then
                                 If Cards(A).NoDiscardPerm = False Then
-                                    DiscardTheCard(Who, CInt(A))
+                                    DiscardTheCard(Who, A)
                                     Exit Sub
                                 End If
                             End If
@@ -225,7 +225,7 @@ Partial Public Class Table
                         If Cards(A).inSet = False Then
                             If A <> DisTaken Then
                                 If Cards(A).NoDiscardPerm = False Then
-                                    DiscardTheCard(Who, CInt(A))
+                                    DiscardTheCard(Who, A)
                                     Exit Sub
                                 End If
                             End If
@@ -243,7 +243,7 @@ Partial Public Class Table
                         If Cards(A).inSet = False Then
                             If A <> DisTaken Then
                                 If Cards(A).NoDiscardPerm = False Then
-                                    DiscardTheCard(Who, CInt(A))
+                                    DiscardTheCard(Who, A)
                                     Exit Sub
                                 End If
                             End If
@@ -261,7 +261,7 @@ Partial Public Class Table
                         If Cards(A).inSet = False Then
                             If A <> DisTaken Then
                                 If Cards(A).NoDiscardPerm = False Then
-                                    DiscardTheCard(Who, CInt(A))
+                                    DiscardTheCard(Who, A)
                                     Exit Sub
                                 End If
                             End If
@@ -279,7 +279,7 @@ Partial Public Class Table
                         If Cards(A).inSet = False Then
                             If A <> DisTaken Then
                                 If Cards(A).NoDiscardPerm = False Then
-                                    DiscardTheCard(Who, CInt(A))
+                                    DiscardTheCard(Who, A)
                                     Exit Sub
                                 End If
                             End If
@@ -297,7 +297,7 @@ Partial Public Class Table
                         If Cards(A).inSet = False Then
                             If A <> DisTaken Then
                                 If Cards(A).NoDiscardPerm = False Then
-                                    DiscardTheCard(Who, CInt(A))
+                                    DiscardTheCard(Who, A)
                                     Exit Sub
                                 End If
                             End If
@@ -311,7 +311,7 @@ Partial Public Class Table
         ' DisTaken. It ignores all of those flags and discards the lowest held index.
         For A As Integer = 1 To 104
             If Cards(A).Pos = Who Then
-                DiscardTheCard(Who, CInt(A))
+                DiscardTheCard(Who, A)
                 Exit Sub
             End If
         Next A
@@ -320,7 +320,7 @@ Partial Public Class Table
         ' to 108.
         For A As Integer = 1 To 108
             If Cards(A).Pos = Who Then
-                DiscardTheCard(Who, CInt(A))
+                DiscardTheCard(Who, A)
                 Exit For
             End If
         Next A
@@ -452,29 +452,29 @@ Partial Public Class Table
                 ' In these rounds only run slot 1 is examined.
                 Case 0, 3
 
-                    If HasRun(CInt(Who), 1) = True Then
+                    If HasRun(Who, 1) = True Then
 
                         ' All four indices must be set before Cards is indexed with them.
-                        If FCard(CInt(Who), 1) > 0 And SCard(CInt(Who), 1) > 0 And TCard(CInt(Who), 1) > 0 And LCard(CInt(Who), 1) > 0 Then
+                        If FCard(Who, 1) > 0 And SCard(Who, 1) > 0 And TCard(Who, 1) > 0 And LCard(Who, 1) > 0 Then
 
                             For G As Integer = 1 To 108
 
                                 If Cards(G).Pos = Who Then
 
                                     ' The run's suit is taken from its FCard card.
-                                    If Cards(G).Suit = Cards(CInt(FCard(CInt(Who), 1))).Suit Then
+                                    If Cards(G).Suit = Cards(FCard(Who, 1)).Suit Then
 
                                         ' Comparing ranks rather than indices also excludes a
                                         ' second-deck copy of a card already in the run. For
                                         ' example, with 5, 6, 7 and 8 of Hearts recorded, a 10 of
                                         ' Hearts is returned but a second 6 of Hearts is not.
-                                        If Cards(G).Rank <> Cards(CInt(FCard(CInt(Who), 1))).Rank Then
+                                        If Cards(G).Rank <> Cards(FCard(Who, 1)).Rank Then
 
-                                            If Cards(G).Rank <> Cards(CInt(SCard(CInt(Who), 1))).Rank Then
+                                            If Cards(G).Rank <> Cards(SCard(Who, 1)).Rank Then
 
-                                                If Cards(G).Rank <> Cards(CInt(TCard(CInt(Who), 1))).Rank Then
+                                                If Cards(G).Rank <> Cards(TCard(Who, 1)).Rank Then
 
-                                                    If Cards(G).Rank <> Cards(CInt(LCard(CInt(Who), 1))).Rank Then
+                                                    If Cards(G).Rank <> Cards(LCard(Who, 1)).Rank Then
 
                                                         If Cards(G).NoDiscardPerm = False Then
 
@@ -505,23 +505,23 @@ Partial Public Class Table
                 ' search, so a slot-1 match always beats later slots.
                 Case 1, 4, 5
 
-                    If HasRun(CInt(Who), 1) = True Then
+                    If HasRun(Who, 1) = True Then
 
-                        If FCard(CInt(Who), 1) > 0 And SCard(CInt(Who), 1) > 0 And TCard(CInt(Who), 1) > 0 And LCard(CInt(Who), 1) > 0 Then
+                        If FCard(Who, 1) > 0 And SCard(Who, 1) > 0 And TCard(Who, 1) > 0 And LCard(Who, 1) > 0 Then
 
                             For G As Integer = 1 To 108
 
                                 If Cards(G).Pos = Who Then
 
-                                    If Cards(G).Suit = Cards(CInt(FCard(CInt(Who), 1))).Suit Then
+                                    If Cards(G).Suit = Cards(FCard(Who, 1)).Suit Then
 
-                                        If Cards(G).Rank <> Cards(CInt(FCard(CInt(Who), 1))).Rank And Cards(G).NoDiscardPerm = False Then
+                                        If Cards(G).Rank <> Cards(FCard(Who, 1)).Rank And Cards(G).NoDiscardPerm = False Then
 
-                                            If Cards(G).Rank <> Cards(CInt(SCard(CInt(Who), 1))).Rank And Cards(G).NoDiscardPerm = False Then
+                                            If Cards(G).Rank <> Cards(SCard(Who, 1)).Rank And Cards(G).NoDiscardPerm = False Then
 
-                                                If Cards(G).Rank <> Cards(CInt(TCard(CInt(Who), 1))).Rank And Cards(G).NoDiscardPerm = False Then
+                                                If Cards(G).Rank <> Cards(TCard(Who, 1)).Rank And Cards(G).NoDiscardPerm = False Then
 
-                                                    If Cards(G).Rank <> Cards(CInt(LCard(CInt(Who), 1))).Rank And Cards(G).NoDiscardPerm = False Then
+                                                    If Cards(G).Rank <> Cards(LCard(Who, 1)).Rank And Cards(G).NoDiscardPerm = False Then
 
                                                         If Cards(G).NoDiscardPerm = False Then
                                                             Return G
@@ -546,23 +546,23 @@ Partial Public Class Table
                     End If
 
                     ' This is reached only when slot 1 is missing, incomplete, or yielded no card.
-                    If HasRun(CInt(Who), 2) = True Then
+                    If HasRun(Who, 2) = True Then
 
-                        If FCard(CInt(Who), 2) > 0 And SCard(CInt(Who), 2) > 0 And TCard(CInt(Who), 2) > 0 And LCard(CInt(Who), 2) > 0 Then
+                        If FCard(Who, 2) > 0 And SCard(Who, 2) > 0 And TCard(Who, 2) > 0 And LCard(Who, 2) > 0 Then
 
                             For G As Integer = 1 To 108
 
                                 If Cards(G).Pos = Who Then
 
-                                    If Cards(G).Suit = Cards(CInt(FCard(CInt(Who), 2))).Suit Then
+                                    If Cards(G).Suit = Cards(FCard(Who, 2)).Suit Then
 
-                                        If Cards(G).Rank <> Cards(CInt(FCard(CInt(Who), 2))).Rank And Cards(G).NoDiscardPerm = False Then
+                                        If Cards(G).Rank <> Cards(FCard(Who, 2)).Rank And Cards(G).NoDiscardPerm = False Then
 
-                                            If Cards(G).Rank <> Cards(CInt(SCard(CInt(Who), 2))).Rank And Cards(G).NoDiscardPerm = False Then
+                                            If Cards(G).Rank <> Cards(SCard(Who, 2)).Rank And Cards(G).NoDiscardPerm = False Then
 
-                                                If Cards(G).Rank <> Cards(CInt(TCard(CInt(Who), 2))).Rank And Cards(G).NoDiscardPerm = False Then
+                                                If Cards(G).Rank <> Cards(TCard(Who, 2)).Rank And Cards(G).NoDiscardPerm = False Then
 
-                                                    If Cards(G).Rank <> Cards(CInt(LCard(CInt(Who), 2))).Rank And Cards(G).NoDiscardPerm = False Then
+                                                    If Cards(G).Rank <> Cards(LCard(Who, 2)).Rank And Cards(G).NoDiscardPerm = False Then
 
                                                         If Cards(G).NoDiscardPerm = False Then
                                                             Return G
@@ -588,23 +588,23 @@ Partial Public Class Table
 
                     ' The NoDiscardPerm test is made at the suit check here, but the selection is
                     ' the same as for slots 1 and 2.
-                    If HasRun(CInt(Who), 3) = True Then
+                    If HasRun(Who, 3) = True Then
 
-                        If FCard(CInt(Who), 3) > 0 And SCard(CInt(Who), 3) > 0 And TCard(CInt(Who), 3) > 0 And LCard(CInt(Who), 3) > 0 Then
+                        If FCard(Who, 3) > 0 And SCard(Who, 3) > 0 And TCard(Who, 3) > 0 And LCard(Who, 3) > 0 Then
 
                             For G As Integer = 1 To 108
 
                                 If Cards(G).Pos = Who Then
 
-                                    If Cards(G).Suit = Cards(CInt(FCard(CInt(Who), 3))).Suit And Cards(G).NoDiscardPerm = False Then
+                                    If Cards(G).Suit = Cards(FCard(Who, 3)).Suit And Cards(G).NoDiscardPerm = False Then
 
-                                        If Cards(G).Rank <> Cards(CInt(FCard(CInt(Who), 3))).Rank Then
+                                        If Cards(G).Rank <> Cards(FCard(Who, 3)).Rank Then
 
-                                            If Cards(G).Rank <> Cards(CInt(SCard(CInt(Who), 3))).Rank Then
+                                            If Cards(G).Rank <> Cards(SCard(Who, 3)).Rank Then
 
-                                                If Cards(G).Rank <> Cards(CInt(TCard(CInt(Who), 3))).Rank Then
+                                                If Cards(G).Rank <> Cards(TCard(Who, 3)).Rank Then
 
-                                                    If Cards(G).Rank <> Cards(CInt(LCard(CInt(Who), 3))).Rank Then
+                                                    If Cards(G).Rank <> Cards(LCard(Who, 3)).Rank Then
 
                                                         If Cards(G).NoDiscardPerm = False Then
                                                             Return G

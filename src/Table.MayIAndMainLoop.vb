@@ -419,7 +419,7 @@ Partial Public Class Table
     Private Sub ScrubMeldsMadeP()
         For i As Integer = 7 To 9
             If Melds(i).Started = True Then
-                Call RemoveCardsMeldedP(CType(i, MeldsNum))
+                Call RemoveCardsMeldedP(i)
             End If
         Next i
 
@@ -519,7 +519,7 @@ Partial Public Class Table
         ' Cast to WH, values 0 to 3 cover all four seats, so every hand is sorted before points
         ' are counted.
         For i As Integer = 0 To 3
-            Call SortHandAll(CType(i, WH))
+            Call SortHandAll(i)
         Next i
 
         Dim NewPts As Integer = 0

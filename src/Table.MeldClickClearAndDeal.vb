@@ -20,9 +20,9 @@ Partial Public Class Table
         PrintBotsLabel(WH.WHP, " Melding " & Cards(Fd).DisplayName)
         ' The meld count goes up before MoveToMelds, so the move sees the new total.
         Melds(Md).NCM += 1
-        MoveToMelds(WH.WHP, CType(Md, MeldsNum), Fd)
+        MoveToMelds(WH.WHP, Md, Fd)
         ' The run is re-sorted after each card, so its end ranks stay ordered as cards arrive.
-        SortMeldsRun(CType(Md, MeldsNum))
+        SortMeldsRun(Md)
         SortHandAll(WH.WHP)
 
         Cards(Sd).Pos = WH.InMeld
@@ -31,8 +31,8 @@ Partial Public Class Table
         PrintBotsLabel(WH.WHP, " Melding " & Cards(Sd).DisplayName)
         PauseIt()
         Melds(Md).NCM += 1
-        MoveToMelds(WH.WHP, CType(Md, MeldsNum), Sd)
-        SortMeldsRun(CType(Md, MeldsNum))
+        MoveToMelds(WH.WHP, Md, Sd)
+        SortMeldsRun(Md)
         SortHandAll(WH.WHP)
 
         Cards(Td).Pos = WH.InMeld
@@ -41,8 +41,8 @@ Partial Public Class Table
         PrintBotsLabel(WH.WHP, " Melding " & Cards(Td).DisplayName)
         PauseIt()
         Melds(Md).NCM += 1
-        MoveToMelds(WH.WHP, CType(Md, MeldsNum), Td)
-        SortMeldsRun(CType(Md, MeldsNum))
+        MoveToMelds(WH.WHP, Md, Td)
+        SortMeldsRun(Md)
         SortHandAll(WH.WHP)
 
         Cards(Ld).Pos = WH.InMeld
@@ -51,8 +51,8 @@ Partial Public Class Table
         PrintBotsLabel(WH.WHP, " Melding " & Cards(Ld).DisplayName)
         PauseIt()
         Melds(Md).NCM += 1
-        MoveToMelds(WH.WHP, CType(Md, MeldsNum), Ld)
-        SortMeldsRun(CType(Md, MeldsNum))
+        MoveToMelds(WH.WHP, Md, Ld)
+        SortMeldsRun(Md)
         SortHandAll(WH.WHP)
 
         ' Made is set only after all four cards are placed, so the contract check below counts
@@ -109,10 +109,10 @@ Partial Public Class Table
                 MessageBox.Show(My.Settings.Pname & " you cannot Meld anything until you have taken a card.", "False Move", MessageBoxButtons.OK, MessageBoxIcon.Stop, MessageBoxDefaultButton.Button1)
                 Exit Sub
             End If
-            If Melds(CInt(SelectedMeld)).MeldType = MeldTypes.aSet Then
+            If Melds(SelectedMeld).MeldType = MeldTypes.aSet Then
                 ' Only melds 7, 8 and 9 are contract melds that the player can start.
                 If SelectedMeld = 7 Or SelectedMeld = 8 Or SelectedMeld = 9 Then
-                    If Melds(CInt(SelectedMeld)).Made = False Then
+                    If Melds(SelectedMeld).Made = False Then
                         If CheckValiditySet() Then
                             ' A set takes the three selected cards. A run takes four, including
                             ' LCardP.
@@ -126,9 +126,9 @@ Partial Public Class Table
                 End If
             End If
 
-            If Melds(CInt(SelectedMeld)).MeldType = MeldTypes.Arun Then
+            If Melds(SelectedMeld).MeldType = MeldTypes.Arun Then
                 If SelectedMeld = 7 Or SelectedMeld = 8 Or SelectedMeld = 9 Then
-                    If Melds(CInt(SelectedMeld)).Made = False Then
+                    If Melds(SelectedMeld).Made = False Then
                         If CheckValidityRun() Then
                             MakeTheMeldRun4P(SelectedMeld, FCardP, SCardP, TCardP, LCardP)
                             cmdTakeBack.Visible = True
@@ -147,16 +147,16 @@ Partial Public Class Table
             Dim PosJoker As Integer = 0
             Dim IX As Integer
 
-            If Melds(CInt(SelectedMeld)).MeldType = MeldTypes.Arun AndAlso Melds(CInt(SelectedMeld)).Made = True Then
+            If Melds(SelectedMeld).MeldType = MeldTypes.Arun AndAlso Melds(SelectedMeld).Made = True Then
                 ' Jokers are cards 105 to 108. If more than one sits in this run, the last one
                 ' found is the one offered for swapping.
                 For IX = 105 To 108
-                    If Cards(IX).InMeld(CInt(SelectedMeld)) Then
+                    If Cards(IX).InMeld(SelectedMeld) Then
                         ' While a joker is in a run, its Rank holds the rank it stands in for, and
                         ' the run's suit supplies its suit. That rank and suit are what the
                         ' replacing card must match.
                         RankJk = Cards(IX).Rank
-                        SuitJk = Melds(CInt(SelectedMeld)).Suit
+                        SuitJk = Melds(SelectedMeld).Suit
                         PosJoker = IX
                     End If
                 Next
@@ -170,7 +170,7 @@ Partial Public Class Table
                             If Cards(IX).Rank = RankJk Then
                                 If Cards(IX).Suit = SuitJk Then
                                     Cards(PosJoker).Pos = WH.WHP
-                                    Cards(PosJoker).InMeld(CInt(SelectedMeld)) = False
+                                    Cards(PosJoker).InMeld(SelectedMeld) = False
                                     ' Clearing the suit and setting the rank back to Joker frees
                                     ' the joker to stand in for a new rank later.
                                     Cards(PosJoker).Suit = Suits.NoSuit
@@ -178,12 +178,12 @@ Partial Public Class Table
                                     MoveJokerHand(WH.WHP, PosJoker)
                                     SortHandAll(WH.WHP)
 
-                                    Cards(IX).InMeld(CInt(SelectedMeld)) = True
+                                    Cards(IX).InMeld(SelectedMeld) = True
                                     Cards(IX).Pos = WH.InMeld
                                     Cards(IX).InRun = True
-                                    Cards(IX).InMeld(CInt(SelectedMeld)) = True
-                                    MoveToMelds(WH.WHP, CType(SelectedMeld, MeldsNum), IX)
-                                    SortMeldsRun(CType(SelectedMeld, MeldsNum))
+                                    Cards(IX).InMeld(SelectedMeld) = True
+                                    MoveToMelds(WH.WHP, SelectedMeld, IX)
+                                    SortMeldsRun(SelectedMeld)
                                     SortHandAll(WH.WHP)
                                     ' Only one joker swap happens per click. The lay-off checks
                                     ' below are skipped for this click.
@@ -196,14 +196,14 @@ Partial Public Class Table
             End If
         End If
         If ContractMade(0) AndAlso CardTaken AndAlso Turn(0) Then
-            If Melds(CInt(SelectedMeld)).MeldType = MeldTypes.aSet Then
+            If Melds(SelectedMeld).MeldType = MeldTypes.aSet Then
                 If PlayingOff Then
-                    If LayEmOffSetP(CInt(SelectedMeld)) Then Exit Sub
+                    If LayEmOffSetP(SelectedMeld) Then Exit Sub
                 End If
             End If
-            If Melds(CInt(SelectedMeld)).MeldType = MeldTypes.Arun And CardTaken Then
+            If Melds(SelectedMeld).MeldType = MeldTypes.Arun And CardTaken Then
                 If PlayingOff Then
-                    If LayEmOffRunP(CInt(SelectedMeld)) Then Exit Sub
+                    If LayEmOffRunP(SelectedMeld) Then Exit Sub
                 End If
             End If
         End If
@@ -216,7 +216,7 @@ Partial Public Class Table
             ' click.
             If Cards(IX).Pos = WH.WHP Then
                 If Cards(IX).Rank = Melds(Meld).Rank Then
-                    AddOneToMeld(WH.WHP, CType(Meld, MeldsNum), IX)
+                    AddOneToMeld(WH.WHP, Meld, IX)
                     Return True
                 End If
             End If
@@ -231,11 +231,11 @@ Partial Public Class Table
                     ' A card fits a run only if it matches the run's suit and its rank is next to
                     ' one end: BCRank + 1 or TCRank - 1. For example, with BCRank 5 and TCRank 9,
                     ' a 6 or an 8 fits.
-                    If CInt(Cards(IX).Rank) = CInt(Melds(Meld).BCRank) + 1 Then
-                        AddOneToMeld(WH.WHP, CType(Meld, MeldsNum), IX) : Return True
+                    If Cards(IX).Rank = Melds(Meld).BCRank + 1 Then
+                        AddOneToMeld(WH.WHP, Meld, IX) : Return True
                     End If
-                    If CInt(Cards(IX).Rank) = CInt(Melds(Meld).TCRank) - 1 Then
-                        AddOneToMeld(WH.WHP, CType(Meld, MeldsNum), IX)
+                    If Cards(IX).Rank = Melds(Meld).TCRank - 1 Then
+                        AddOneToMeld(WH.WHP, Meld, IX)
                         AnyWinner(WH.WHP)
                         Return True
                     End If
@@ -261,7 +261,7 @@ Partial Public Class Table
         BtnSortSets.Visible = False
         ' Clears run and set state for all four seats, 0 to 3.
         For W As Integer = 0 To 3
-            ClearInSetInRun(CType(W, WH))
+            ClearInSetInRun(W)
             HasRun(W, W) = False
         Next
 
@@ -318,41 +318,41 @@ Partial Public Class Table
                 Next
             Next
 
-            LblPscore1.Text = CStr(0)
-            LblPscore2.Text = CStr(0)
-            LblPscore3.Text = CStr(0)
-            LblPscore4.Text = CStr(0)
-            LblPscore5.Text = CStr(0)
-            LblPscore6.Text = CStr(0)
-            LblPscore7.Text = CStr(0)
+            LblPscore1.Text = "0"
+            LblPscore2.Text = "0"
+            LblPscore3.Text = "0"
+            LblPscore4.Text = "0"
+            LblPscore5.Text = "0"
+            LblPscore6.Text = "0"
+            LblPscore7.Text = "0"
 
-            LblWscore1.Text = CStr(0)
-            LblWscore2.Text = CStr(0)
-            LblWscore3.Text = CStr(0)
-            LblWscore4.Text = CStr(0)
-            LblWscore5.Text = CStr(0)
-            LblWscore6.Text = CStr(0)
-            LblWscore7.Text = CStr(0)
+            LblWscore1.Text = "0"
+            LblWscore2.Text = "0"
+            LblWscore3.Text = "0"
+            LblWscore4.Text = "0"
+            LblWscore5.Text = "0"
+            LblWscore6.Text = "0"
+            LblWscore7.Text = "0"
 
-            LblNscore1.Text = CStr(0)
-            LblNscore2.Text = CStr(0)
-            LblNscore3.Text = CStr(0)
-            LblNscore4.Text = CStr(0)
-            LblNscore5.Text = CStr(0)
-            LblNscore6.Text = CStr(0)
-            LblNscore7.Text = CStr(0)
+            LblNscore1.Text = "0"
+            LblNscore2.Text = "0"
+            LblNscore3.Text = "0"
+            LblNscore4.Text = "0"
+            LblNscore5.Text = "0"
+            LblNscore6.Text = "0"
+            LblNscore7.Text = "0"
 
-            LblEscore1.Text = CStr(0)
-            LblEscore2.Text = CStr(0)
-            LblEscore3.Text = CStr(0)
-            LblEscore4.Text = CStr(0)
-            LblEscore5.Text = CStr(0)
-            LblEscore6.Text = CStr(0)
-            LblEscore7.Text = CStr(0)
-            LblPpoints.Text = My.Settings.Pname & " Points: " & CStr(My.Settings.TSP)
-            LblWpoints.Text = My.Settings.Wname & " Points: " & CStr(My.Settings.TSW)
-            LblNpoints.Text = My.Settings.Nname & " Points: " & CStr(My.Settings.TSN)
-            LblEpoints.Text = My.Settings.Ename & " Points: " & CStr(My.Settings.TSE)
+            LblEscore1.Text = "0"
+            LblEscore2.Text = "0"
+            LblEscore3.Text = "0"
+            LblEscore4.Text = "0"
+            LblEscore5.Text = "0"
+            LblEscore6.Text = "0"
+            LblEscore7.Text = "0"
+            LblPpoints.Text = My.Settings.Pname & " Points: " & My.Settings.TSP
+            LblWpoints.Text = My.Settings.Wname & " Points: " & My.Settings.TSW
+            LblNpoints.Text = My.Settings.Nname & " Points: " & My.Settings.TSN
+            LblEpoints.Text = My.Settings.Ename & " Points: " & My.Settings.TSE
             LblToRnd.Text = "To Round: 0"
         End If
 

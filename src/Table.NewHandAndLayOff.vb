@@ -29,7 +29,7 @@ Partial Public Class Table
         BtnSortSets.Visible = True
         BtnSortSuits.Visible = True
         For i As Integer = 0 To 3
-            SortHandAll(CType(i, WH))
+            SortHandAll(i)
         Next i
         PauseIt()
         ' The discard is turned up only after the hands are sorted and the pause. GameStarted is
@@ -300,8 +300,8 @@ Partial Public Class Table
                                 MoveJokerHand(Who, MoCardNum)
                                 Cards(N).InMeld(MoNum) = True
                                 Cards(N).Pos = WH.InMeld
-                                MoveToMelds(Who, CType(MoNum, MeldsNum), N)
-                                SortMeldsRun(CType(MoNum, MeldsNum))
+                                MoveToMelds(Who, MoNum, N)
+                                SortMeldsRun(MoNum)
                                 Exit For
                             End If
                         End If
@@ -315,15 +315,15 @@ Partial Public Class Table
     Private Sub AddOneToMeld(ByVal Who As WH, ByVal MI As MeldsNum, ByVal CI As Integer)
 
         Cards(CI).Pos = WH.InMeld
-        Cards(CI).InMeld(CType(MI, Integer)) = True
+        Cards(CI).InMeld(MI) = True
 
-        With Melds(CType(MI, Integer))
+        With Melds(MI)
             .NCM += 1
         End With
         ' MoveToMelds is skipped for WHP. Only the computer players' cards are moved here.
         If Not Who = WH.WHP Then MoveToMelds(Who, MI, CI)
         ' Any meld that is not a run is sorted and flagged as a set.
-        If Melds(CType(MI, Integer)).MeldType = MeldTypes.Arun Then
+        If Melds(MI).MeldType = MeldTypes.Arun Then
             SortMeldsRun(MI)
             Cards(CI).InRun = True
         Else
@@ -373,7 +373,7 @@ Partial Public Class Table
         ' Jokers are added separately because the scan above covers only cards 1 to 104. Example:
         ' 3 cards in hand, 2 meldable naturals plus 1 joker gives 3 and returns True.
         NMeldable += NumJoke
-        If NMeldable = NCH(CType(Who, Integer)) Then Return True
+        If NMeldable = NCH(Who) Then Return True
         Return False
     End Function
     Private Sub LayOffCardsBots(ByVal Who As WH)
@@ -381,9 +381,9 @@ Partial Public Class Table
         GetAndDisplayNCH()
 
         ' The joker swap is tried only while the hand holds more than four cards.
-        If NCH(CType(Who, Integer)) > 4 Then SwapJokerCheck(Who)
+        If NCH(Who) > 4 Then SwapJokerCheck(Who)
         ' With four or fewer cards, nothing is laid off unless every card in hand can be placed.
-        If NCH(CType(Who, Integer)) <= 4 Then
+        If NCH(Who) <= 4 Then
             If CheckAllMeldable(Who) = False Then Exit Sub
         End If
         'Check if Same Rank Card and lay off 
@@ -398,7 +398,7 @@ Partial Public Class Table
                             End If
 
                             PrintBotsLabel(Who, MsgLayingOff & Cards(N).DisplayName)
-                            AddOneToMeld(Who, CType(I, MeldsNum), N)
+                            AddOneToMeld(Who, I, N)
                             PauseIt()
                             AnyWinner(Who)
                             ' Every lay-off can end the hand, so scanning stops as soon as a win
@@ -423,7 +423,7 @@ Partial Public Class Table
                             End If
 
                             PrintBotsLabel(Who, MsgLayingOff & Cards(N).DisplayName)
-                            AddOneToMeld(Who, CType(I, MeldsNum), N)
+                            AddOneToMeld(Who, I, N)
                             PauseIt()
                             AnyWinner(Who)
                             If GameWon Or HandWon Then Exit Sub
@@ -441,10 +441,10 @@ Partial Public Class Table
                 For N As Integer = 1 To 104
                     If Cards(N).Pos = Who Then
 
-                        If CType(Cards(N).Rank, Integer) = CType(Melds(I).TCRank, Integer) - 1 Then
+                        If Cards(N).Rank = Melds(I).TCRank - 1 Then
                             If Cards(N).Suit = Melds(I).Suit Then
                                 PrintBotsLabel(Who, MsgLayingOff & Cards(N).DisplayName)
-                                AddOneToMeld(Who, CType(I, MeldsNum), N)
+                                AddOneToMeld(Who, I, N)
                                 AnyWinner(Who)
                                 If GameWon Or HandWon Then Exit Sub
                             End If
@@ -458,10 +458,10 @@ Partial Public Class Table
             If Melds(I).Made = True And Melds(I).MeldType = MeldTypes.Arun Then
                 For N As Integer = 1 To 104
                     If Cards(N).Pos = Who Then
-                        If CType(Cards(N).Rank, Integer) = CType(Melds(I).TCRank, Integer) - 1 Then
+                        If Cards(N).Rank = Melds(I).TCRank - 1 Then
                             If Cards(N).Suit = Melds(I).Suit Then
                                 PrintBotsLabel(Who, MsgLayingOff & Cards(N).DisplayName)
-                                AddOneToMeld(Who, CType(I, MeldsNum), N)
+                                AddOneToMeld(Who, I, N)
                                 AnyWinner(Who)
                                 If GameWon Or HandWon Then Exit Sub
                             End If
@@ -475,10 +475,10 @@ Partial Public Class Table
             If Melds(I).Made = True And Melds(I).MeldType = MeldTypes.Arun Then
                 For N As Integer = 1 To 104
                     If Cards(N).Pos = Who Then
-                        If CType(Cards(N).Rank, Integer) = CType(Melds(I).BCRank, Integer) + 1 Then
+                        If Cards(N).Rank = Melds(I).BCRank + 1 Then
                             If Cards(N).Suit = Melds(I).Suit Then
                                 PrintBotsLabel(Who, MsgLayingOff & Cards(N).DisplayName)
-                                AddOneToMeld(Who, CType(I, MeldsNum), N)
+                                AddOneToMeld(Who, I, N)
                                 AnyWinner(Who)
                                 If GameWon Or HandWon Then Exit Sub
                             End If
@@ -493,10 +493,10 @@ Partial Public Class Table
             If Melds(I).Made = True And Melds(I).MeldType = MeldTypes.Arun Then
                 For N As Integer = 1 To 104
                     If Cards(N).Pos = Who Then
-                        If CType(Cards(N).Rank, Integer) = CType(Melds(I).TCRank, Integer) - 1 Then
+                        If Cards(N).Rank = Melds(I).TCRank - 1 Then
                             If Cards(N).Suit = Melds(I).Suit Then
                                 PrintBotsLabel(Who, MsgLayingOff & Cards(N).DisplayName)
-                                AddOneToMeld(Who, CType(I, MeldsNum), N)
+                                AddOneToMeld(Who, I, N)
                                 AnyWinner(Who)
                                 If GameWon Or HandWon Then Exit Sub
                             End If
@@ -514,7 +514,7 @@ Partial Public Class Table
                         Cards(N).Rank = Melds(I).Rank
                         Cards(N).Suit = Suits.NoSuit
                         PrintBotsLabel(Who, MsgLayingOff & Cards(N).DisplayName)
-                        AddOneToMeld(Who, CType(I, MeldsNum), N)
+                        AddOneToMeld(Who, I, N)
                         AnyWinner(Who)
                         If GameWon Or HandWon Then Exit Sub
                         Exit For
@@ -531,11 +531,11 @@ Partial Public Class Table
                         If Cards(N).Pos = Who Then
                             ' The guard keeps the joker's assigned rank at 1 or above. Example:
                             ' TCRank 5 gives the joker rank 4.
-                            If CType(Melds(I).TCRank, Integer) > 1 Then
-                                Cards(N).Rank = CType(Melds(I).TCRank, Integer) - 1
+                            If Melds(I).TCRank > 1 Then
+                                Cards(N).Rank = Melds(I).TCRank - 1
                                 Cards(N).Suit = Melds(I).Suit
                                 PrintBotsLabel(Who, "is Laying Off Joker.")
-                                AddOneToMeld(Who, CType(I, MeldsNum), N)
+                                AddOneToMeld(Who, I, N)
                                 AnyWinner(Who)
                                 If GameWon Or HandWon Then Exit Sub
                                 Exit For
@@ -551,11 +551,11 @@ Partial Public Class Table
                         If Cards(N).Pos = Who Then
                             ' The guard keeps the assigned rank at 13 or below. Example: BCRank 9
                             ' gives rank 10.
-                            If CType(Melds(I).BCRank, Integer) < 13 Then
-                                Cards(N).Rank = CType(Melds(I).BCRank, Integer) + 1
+                            If Melds(I).BCRank < 13 Then
+                                Cards(N).Rank = Melds(I).BCRank + 1
                                 Cards(N).Suit = Melds(I).Suit
                                 PrintBotsLabel(Who, "is Laying Off Joker.")
-                                AddOneToMeld(Who, CType(I, MeldsNum), N)
+                                AddOneToMeld(Who, I, N)
 
                                 AnyWinner(Who)
                                 If GameWon Or HandWon Then Exit Sub
