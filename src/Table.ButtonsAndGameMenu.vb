@@ -8,7 +8,7 @@ Partial Public Class Table
         ' value and suit.
         Cards(JokerIndex).Rank = Ranks.Joker
         Cards(JokerIndex).Suit = Suits.NoSuit
-        JokerVal = 0
+        JokerVal = Ranks.NoRank
         JokerSuit = 0
         ' Done is set on cancel as well as on a choice, so whatever checks it treats the joker
         ' prompt as finished.

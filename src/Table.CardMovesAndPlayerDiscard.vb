@@ -108,7 +108,7 @@ Partial Public Class Table
             If MI = MeldsNum.Meld10 Then Cds(CI).Location = New Point(521, 200)
             If MI = MeldsNum.Meld11 Then Cds(CI).Location = New Point(586, 200)
             If MI = MeldsNum.Meld12 Then Cds(CI).Location = New Point(651, 200)
-            If MI = 12 Then Cds(CI).Location = New Point(716, 200)
+            If MI = MeldsNum.Meld12 Then Cds(CI).Location = New Point(716, 200)
         End If
         ' Sound does not depend on the animation setting.
         If My.Settings.Sound Then PlayCardOther()

@@ -444,7 +444,7 @@ Partial Class Table
                         ' Outside card below the pair. With a pair of Six and Seven it looks for a
                         ' Four, and the joker becomes the Five, giving Four, Five, Six, Seven in
                         ' slot order.
-                        Tst2 = (Cards(Fd).Rank >= 2)
+                        Tst2 = (Cards(Fd).Rank >= Ranks.Three)
                         If Tst2 Then
                             Tst3 = (Cards(k).Rank = Cards(Fd).Rank - 2)
                             If Tst3 Then
@@ -506,7 +506,7 @@ Partial Class Table
                     PicCard2 = (Cards(KK).Suit = St)
                     If PicCard2 Then
                         Dim PicCard3 As Boolean
-                        PicCard3 = (Cards(Fd).Rank <= 9)
+                        PicCard3 = (Cards(Fd).Rank <= Ranks.Ten)
                         If PicCard3 Then
                             Dim PicCard4 As Boolean
                             ' Outside card above the pair. With a pair of Six and Seven it looks

@@ -49,7 +49,7 @@ Partial Public Class Table
                 CheckTheRun(Who, 1, RunSuit)
                 If HasRun(Who, 1) Then Exit Do
                 RunSuit += 1
-            Loop Until RunSuit > 7
+            Loop Until RunSuit > Suits.Spades
             ' The second run is only looked for once a first run exists.
             If HasRun(Who, 1) Then
                 RunSuit = Suits.Diamonds
@@ -57,7 +57,7 @@ Partial Public Class Table
                     CheckTheRun(Who, 2, RunSuit)
                     If HasRun(Who, 2) Then Exit Do
                     RunSuit += 1
-                Loop Until RunSuit > 7
+                Loop Until RunSuit > Suits.Spades
             End If
 
 
@@ -70,7 +70,7 @@ Partial Public Class Table
                     Exit Do
                 End If
                 RunRank -= 1
-            Loop Until RunRank < 1
+            Loop Until RunRank < Ranks.Two
 
             ' Both runs and the set are required. A set found without both runs still leaves
             ' GotContract False.
@@ -96,7 +96,7 @@ Partial Public Class Table
                 Do
                     If InBetweenCardPlusJokerCheck(Who, 1, RunSuit) Then Exit Do
                     RunSuit += 1
-                Loop Until RunSuit > 7
+                Loop Until RunSuit > Suits.Spades
 
                 RunSuit = Suits.NoSuit
 
@@ -104,7 +104,7 @@ Partial Public Class Table
                 Do
                     If InBetweenCardPlusJokerCheck(Who, 2, RunSuit) Then Exit Do
                     RunSuit += 1
-                Loop Until RunSuit > 7
+                Loop Until RunSuit > Suits.Spades
 
 
                 If HasRun(Who, 1) And HasRun(Who, 2) Then
@@ -119,7 +119,7 @@ Partial Public Class Table
                             Exit Do
                         End If
                         RunRank -= 1
-                    Loop Until RunRank < 1
+                    Loop Until RunRank < Ranks.Two
                 End If
 
 
@@ -148,7 +148,7 @@ Partial Public Class Table
                             Exit Do
                         End If
                         RunSuit += 1
-                    Loop Until RunSuit > 7
+                    Loop Until RunSuit > Suits.Spades
 
                     RunSuit = Suits.Diamonds
                     Do
@@ -158,7 +158,7 @@ Partial Public Class Table
                             Exit Do
                         End If
                         RunSuit += 1
-                    Loop Until RunSuit > 7
+                    Loop Until RunSuit > Suits.Spades
 
                 End If
 
@@ -172,7 +172,7 @@ Partial Public Class Table
                             Exit Do
                         End If
                         RunRank -= 1
-                    Loop Until RunRank < 1
+                    Loop Until RunRank < Ranks.Two
                 End If
 
 
@@ -193,7 +193,7 @@ Partial Public Class Table
                 Do
                     If InBetweenCardPlusJokerCheck(Who, 1, RunSuit) Then Exit Do
                     RunSuit += 1
-                Loop Until RunSuit > 7
+                Loop Until RunSuit > Suits.Spades
 
                 If HasRun(Who, 1) Then
 
@@ -206,7 +206,7 @@ Partial Public Class Table
                             Exit Do
                         End If
                         RunSuit += 1
-                    Loop Until RunSuit > 7
+                    Loop Until RunSuit > Suits.Spades
 
                     If HasRun(Who, 1) And HasRun(Who, 2) Then
                         RunRank = Ranks.NoRank
@@ -218,7 +218,7 @@ Partial Public Class Table
                                 Exit Do
                             End If
                             RunRank -= 1
-                        Loop Until RunRank < 1
+                        Loop Until RunRank < Ranks.Two
                     End If
 
                     If HasRun(Who, 1) And HasRun(Who, 2) And SetRank <> Ranks.NoRank Then GotContract = True
@@ -245,13 +245,13 @@ Partial Public Class Table
                     Do
                         If InBetweenCardPlusJokerCheck(Who, 1, RunSuit) Then Exit Do
                         RunSuit += 1
-                    Loop Until RunSuit > 7
+                    Loop Until RunSuit > Suits.Spades
 
                     RunSuit = Suits.Diamonds
                     Do
                         If InBetweenCardPlusJokerCheck(Who, 2, RunSuit) Then Exit Do
                         RunSuit += 1
-                    Loop Until RunSuit > 7
+                    Loop Until RunSuit > Suits.Spades
 
                     RunRank = Ranks.NoRank
                     RunRank = Ranks.Ace
@@ -261,7 +261,7 @@ Partial Public Class Table
                             Exit Do
                         End If
                         RunRank -= 1
-                    Loop Until RunRank < 1
+                    Loop Until RunRank < Ranks.Two
 
                 End If
 
@@ -283,7 +283,7 @@ Partial Public Class Table
                     CheckTheRun(Who, 1, RunSuit)
                     If HasRun(Who, 1) Then Exit Do
                     RunSuit += 1
-                Loop Until RunSuit > 7
+                Loop Until RunSuit > Suits.Spades
 
                 If HasRun(Who, 1) Then
 
@@ -296,7 +296,7 @@ Partial Public Class Table
                             Exit Do
                         End If
                         RunSuit += 1
-                    Loop Until RunSuit > 7
+                    Loop Until RunSuit > Suits.Spades
 
                 End If
 
@@ -310,7 +310,7 @@ Partial Public Class Table
                             Exit Do
                         End If
                         RunRank -= 1
-                    Loop Until RunRank < 1
+                    Loop Until RunRank < Ranks.Two
                 End If
 
                 If SetRank <> Ranks.NoRank And HasRun(Who, 1) And HasRun(Who, 2) Then GotContract = True
@@ -333,7 +333,7 @@ Partial Public Class Table
                         Exit Do
                     End If
                     RunSuit += 1
-                Loop Until RunSuit > 7
+                Loop Until RunSuit > Suits.Spades
 
                 RunSuit = Suits.Diamonds
                 Do
@@ -343,7 +343,7 @@ Partial Public Class Table
                         Exit Do
                     End If
                     RunSuit += 1
-                Loop Until RunSuit > 7
+                Loop Until RunSuit > Suits.Spades
 
                 If HasRun(Who, 1) And HasRun(Who, 2) Then
                     RunRank = Ranks.NoRank
@@ -354,7 +354,7 @@ Partial Public Class Table
                             Exit Do
                         End If
                         RunRank -= 1
-                    Loop Until RunRank < 1
+                    Loop Until RunRank < Ranks.Two
                 End If
 
                 If SetRank <> Ranks.NoRank And HasRun(Who, 1) And HasRun(Who, 2) Then GotContract = True
@@ -372,7 +372,7 @@ Partial Public Class Table
                 Do
                     If InBetweenCardPlusJokerCheck(Who, 1, RunSuit) Then Exit Do
                     RunSuit += 1
-                Loop Until RunSuit > 7
+                Loop Until RunSuit > Suits.Spades
 
                 RunSuit = Suits.NoSuit
                 RunSuit = Suits.Diamonds
@@ -380,7 +380,7 @@ Partial Public Class Table
                     CheckTheRun(Who, 2, RunSuit)
                     If HasRun(Who, 2) Then Exit Do
                     RunSuit += 1
-                Loop Until RunSuit > 7
+                Loop Until RunSuit > Suits.Spades
 
                 If HasRun(Who, 1) And HasRun(Who, 2) Then
                     RunRank = Ranks.NoRank
@@ -392,7 +392,7 @@ Partial Public Class Table
                             Exit Do
                         End If
                         RunRank -= 1
-                    Loop Until RunRank < 1
+                    Loop Until RunRank < Ranks.Two
                 End If
 
                 If HasRun(Who, 1) And HasRun(Who, 2) And SetRank <> Ranks.NoRank Then GotContract = True
@@ -417,7 +417,7 @@ Partial Public Class Table
                     CheckTheRun(Who, 1, RunSuit)
                     If HasRun(Who, 1) Then Exit Do
                     RunSuit += 1
-                Loop Until RunSuit > 7
+                Loop Until RunSuit > Suits.Spades
 
                 RunSuit = Suits.NoSuit
                 RunSuit = Suits.Diamonds
@@ -425,7 +425,7 @@ Partial Public Class Table
                     CheckTheRun(Who, 2, RunSuit)
                     If HasRun(Who, 2) Then Exit Do
                     RunSuit += 1
-                Loop Until RunSuit > 7
+                Loop Until RunSuit > Suits.Spades
 
                 If HasRun(Who, 2) And HasRun(Who, 1) Then
                     RunRank = Ranks.NoRank
@@ -438,7 +438,7 @@ Partial Public Class Table
                             Exit Do
                         End If
                         RunRank -= 1
-                    Loop Until RunRank < 1
+                    Loop Until RunRank < Ranks.Two
                 End If
 
                 If SetRank <> Ranks.NoRank And HasRun(Who, 1) And HasRun(Who, 2) Then GotContract = True
@@ -458,7 +458,7 @@ Partial Public Class Table
                     CheckTheRun(Who, 1, RunSuit)
                     If HasRun(Who, 1) Then Exit Do
                     RunSuit += 1
-                Loop Until RunSuit > 7
+                Loop Until RunSuit > Suits.Spades
 
                 If HasRun(Who,1) Then
 
@@ -470,7 +470,7 @@ Partial Public Class Table
                             Exit Do
                         End If
                         RunSuit += 1
-                    Loop Until RunSuit > 7
+                    Loop Until RunSuit > Suits.Spades
 
                 End If
 
@@ -483,7 +483,7 @@ Partial Public Class Table
                             Exit Do
                         End If
                         RunRank -= 1
-                    Loop Until RunRank < 1
+                    Loop Until RunRank < Ranks.Two
                 End If
 
                 If SetRank <> Ranks.NoRank And HasRun(Who, 1) And HasRun(Who, 2) Then GotContract = True
@@ -501,7 +501,7 @@ Partial Public Class Table
                 Do
                     If InBetweenCardPlusJokerCheck(Who, 1, RunSuit) Then Exit Do
                     RunSuit += 1
-                Loop Until RunSuit > 7
+                Loop Until RunSuit > Suits.Spades
 
                 If HasRun(Who, 1) Then
 
@@ -511,7 +511,7 @@ Partial Public Class Table
                         CheckTheRun(Who, 2, RunSuit)
                         If HasRun(Who, 2) Then Exit Do
                         RunSuit += 1
-                    Loop Until RunSuit > 7
+                    Loop Until RunSuit > Suits.Spades
 
                 End If
 
@@ -527,7 +527,7 @@ Partial Public Class Table
                                 Exit Do
                             End If
                             RunRank -= 1
-                        Loop Until RunRank < 1
+                        Loop Until RunRank < Ranks.Two
                     End If
 
                 End If
@@ -573,7 +573,7 @@ Partial Public Class Table
             CheckTheRun(Who, 1, RunSuit)
             If HasRun(Who, 1) Then Exit Do
             RunSuit += 1
-        Loop Until RunSuit > 7
+        Loop Until RunSuit > Suits.Spades
 
         RunSuit = Suits.NoSuit
         RunSuit = Suits.Diamonds
@@ -581,7 +581,7 @@ Partial Public Class Table
             CheckTheRun(Who, 2, RunSuit)
             If HasRun(Who, 2) Then Exit Do
             RunSuit += 1
-        Loop Until RunSuit > 7
+        Loop Until RunSuit > Suits.Spades
 
 
         'want A's
@@ -592,7 +592,7 @@ Partial Public Class Table
             CheckTheRun(Who, 3, RunSuit)
             If HasRun(Who, 3) Then Exit Do
             RunSuit += 1
-        Loop Until RunSuit > 7
+        Loop Until RunSuit > Suits.Spades
 
 
         'Have But missing20, 30, AAA
@@ -606,7 +606,7 @@ Partial Public Class Table
                 Exit Do
             End If
             RunRank -= 1
-        Loop Until RunRank < 1
+        Loop Until RunRank < Ranks.Two
 
     End Sub
 

@@ -63,7 +63,7 @@ Partial Public Class Table
                 Exit Do
             End If
             Rank -= 1
-        Loop Until Rank < 1
+        Loop Until Rank < Ranks.Two
 
         Return R
 
@@ -82,7 +82,7 @@ Partial Public Class Table
                 Exit Do
             End If
             Rank -= 1
-        Loop Until Rank < 1
+        Loop Until Rank < Ranks.Two
 
         Return R
 
@@ -149,11 +149,11 @@ Partial Public Class Table
             RankF = Ranks.NoRank
             RankS = Ranks.NoRank
             RankF = Get3SameCheck(Who)
-            If RankF > 0 Then
+            If RankF > Ranks.NoRank Then
                 RankS = Get2SameCheckWithJoker(Who)
             End If
 
-            If RankF > 0 And RankS > 0 Then
+            If RankF > Ranks.NoRank And RankS > Ranks.NoRank Then
                 If FinalCheckSets(RankF, Who) And FinalCheckSets(RankS, Who) Then
                     GotIt = True
                 End If
@@ -371,7 +371,7 @@ Partial Public Class Table
             CheckTheRun(Who, Run, Suit)
             If HasRun(Who, Run) Then Exit Do
             Suit += 1
-        Loop Until Suit > 7
+        Loop Until Suit > Suits.Spades
 
     End Sub
     Sub GetCheckRunOfThreeJoker(ByVal Who As WH, ByVal Run As Integer)
@@ -384,7 +384,7 @@ Partial Public Class Table
                 Exit Do
             End If
             Suit += 1
-        Loop Until Suit > 7
+        Loop Until Suit > Suits.Spades
 
     End Sub
     ''' <summary>
@@ -465,7 +465,7 @@ Partial Public Class Table
                 RankF = Get3SameCheck(Who)
             End If
 
-            If HasRun(Who, 1) And RankF > 0 Then
+            If HasRun(Who, 1) And RankF > Ranks.NoRank Then
                 GotIt = True
             End If
         End If

@@ -85,7 +85,7 @@ Partial Public Class Table
         AddCardDiscard(Dis)
         GetAndDisplayNCH()
         SortHandAll(Who)
-        JustContracted = 0
+        JustContracted = False
 
     End Sub
     Private Sub DiscardBotsWithContract(ByVal Who As WH)
@@ -113,7 +113,7 @@ Partial Public Class Table
         ' Protection flags are rebuilt from the current table each turn, so protection from an
         ' earlier turn never carries over.
         For M = 1 To 108
-            Cards(M).NoDiscard = 0
+            Cards(M).NoDiscard = False
         Next M
         NoDiscardCheck(Who)
         ' Highest rank first, Ace counted high: the first unprotected held card of the highest
@@ -381,7 +381,7 @@ Partial Public Class Table
             ThreeSameCheck(Who, Ra)
             TwoSameCheck(Who, Ra)
             Ra = Ra + 1
-        Loop While Ra <= 13
+        Loop While Ra <= Ranks.Ace
         ' inSet marks set above are never cleared here and persist for later calls; returns the
         ' first free card, or 0 if every held card is in a set or run.
         For D = 1 To 104
@@ -409,11 +409,11 @@ Partial Public Class Table
 
                 Do
 
-                    ' Tries each suit value from Diamonds up to 7 for run slot 1; a success is
+                    ' Tries each suit from Diamonds up to Spades for run slot 1; a success is
                     ' recorded in HasRun.
                     CheckTheRun(Who, 1, RunSuit1)
                     RunSuit1 = RunSuit1 + 1
-                Loop While RunSuit1 <= 7
+                Loop While RunSuit1 <= Suits.Spades
                 If HasRun(Who, 1) = True Then
                     HasRunsContractCheck = True
                     Exit Function
@@ -427,19 +427,19 @@ Partial Public Class Table
                         Exit Function
                     End If
                     RunSuit2 = RunSuit2 + 1
-                Loop While RunSuit2 <= 7
+                Loop While RunSuit2 <= Suits.Spades
             Case 6
                 RunSuit1 = Suits.Diamonds
 
                 Do
                     CheckTheRun(Who, 1, RunSuit1)
                     RunSuit1 = RunSuit1 + 1
-                Loop While RunSuit1 <= 7
+                Loop While RunSuit1 <= Suits.Spades
                 RunSuit1 = Suits.Diamonds
                 Do
                     CheckTheRun(Who, 2, RunSuit1)
                     RunSuit1 = RunSuit1 + 1
-                Loop While RunSuit1 <= 7
+                Loop While RunSuit1 <= Suits.Spades
                 ' Round 6 needs two runs: either both full runs, or one full run plus a
                 ' joker-assisted run in slot 3.
                 If HasRun(Who, 1) = True And HasRun(Who, 2) = True Then
@@ -456,7 +456,7 @@ Partial Public Class Table
 
                     End If
                     RunSuit2 = RunSuit2 + 1
-                Loop While RunSuit2 <= 7
+                Loop While RunSuit2 <= Suits.Spades
         End Select
     End Function
     ''' <summary>

@@ -458,9 +458,9 @@ Partial Public Class Table
         ' again.
         Melds(NMeld).Made = False
         Melds(NMeld).Started = False
-        Melds(NMeld).BCRank = CType(0, Ranks)
-        Melds(NMeld).TCRank = CType(0, Ranks)
-        Melds(NMeld).Rank = CType(0, Ranks)
+        Melds(NMeld).BCRank = Ranks.NoRank
+        Melds(NMeld).TCRank = Ranks.NoRank
+        Melds(NMeld).Rank = Ranks.NoRank
         Melds(NMeld).NCM = 0
         Melds(NMeld).Suit = Suits.NoSuit
 

@@ -363,8 +363,8 @@ Partial Public Class Table
         Replenished = 0
 
         For IX = 1 To 12
-            Melds(IX).TCRank = 0
-            Melds(IX).BCRank = 0
+            Melds(IX).TCRank = Ranks.NoRank
+            Melds(IX).BCRank = Ranks.NoRank
             Melds(IX).Made = False
             Melds(IX).NCM = 0
             Melds(IX).Suit = Suits.NoSuit

@@ -282,12 +282,12 @@ Partial Public Class Table
                         End If
                     Next N
                 End If
-                If MRank > 0 Then Exit For
+                If MRank > Ranks.NoRank Then Exit For
             Next I
             ' The swap happens only if this player holds a natural card (1 to 104) of exactly that
             ' suit and rank. The joker returns to the hand reset to Joker with no suit, and the
             ' natural card takes its place in the same meld.
-            If MRank > 0 Then
+            If MRank > Ranks.NoRank Then
                 For N As Integer = 1 To 104
                     If Cards(N).Pos = Who Then
                         If Cards(N).Suit = MSuit Then
@@ -394,7 +394,7 @@ Partial Public Class Table
                         If Cards(N).Rank = Melds(I).Rank Then
 
                             If N >= 105 Then
-                                Cards(N).Rank = 0
+                                Cards(N).Rank = Ranks.NoRank
                             End If
 
                             PrintBotsLabel(Who, MsgLayingOff & Cards(N).DisplayName)
@@ -419,7 +419,7 @@ Partial Public Class Table
                         If Cards(N).Rank = Melds(I).Rank Then
 
                             If N >= 105 Then
-                                Cards(N).Rank = 0
+                                Cards(N).Rank = Ranks.NoRank
                             End If
 
                             PrintBotsLabel(Who, MsgLayingOff & Cards(N).DisplayName)
@@ -531,7 +531,7 @@ Partial Public Class Table
                         If Cards(N).Pos = Who Then
                             ' The guard keeps the joker's assigned rank at 1 or above. Example:
                             ' TCRank 5 gives the joker rank 4.
-                            If Melds(I).TCRank > 1 Then
+                            If Melds(I).TCRank > Ranks.Two Then
                                 Cards(N).Rank = Melds(I).TCRank - 1
                                 Cards(N).Suit = Melds(I).Suit
                                 PrintBotsLabel(Who, "is Laying Off Joker.")
@@ -551,7 +551,7 @@ Partial Public Class Table
                         If Cards(N).Pos = Who Then
                             ' The guard keeps the assigned rank at 13 or below. Example: BCRank 9
                             ' gives rank 10.
-                            If Melds(I).BCRank < 13 Then
+                            If Melds(I).BCRank < Ranks.Ace Then
                                 Cards(N).Rank = Melds(I).BCRank + 1
                                 Cards(N).Suit = Melds(I).Suit
                                 PrintBotsLabel(Who, "is Laying Off Joker.")

@@ -316,7 +316,7 @@ Partial Public Class Table
     Private Sub CmdJoker_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdJoker.Click
         ' Zero means no rank or no suit has been picked yet. Both must be set before the joker
         ' card is changed.
-        If JokerVal = 0 Or JokerSuit = 0 Then
+        If JokerVal = Ranks.NoRank Or JokerSuit = 0 Then
             MessageBox.Show(My.Settings.Pname & " you must click on both value and suit including No Suit if applicable - please try again", "Please click value and suit", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
 
             ' Assigning Nothing returns both to zero, so the user has to pick again.
