@@ -43,7 +43,7 @@ Partial Public Class Table
 
             RunSuit = Suits.Diamonds
             ' Do...Loop Until runs the body before testing, so Diamonds is always checked. The
-            ' search tries each suit value up to 7 and stops at the first slot 1 run. With no
+            ' search tries each suit up to Spades and stops at the first slot 1 run. With no
             ' match, RunSuit ends at 8.
             Do
                 CheckTheRun(Who, 1, RunSuit)
