@@ -15,16 +15,16 @@ Partial Public Class Table
         Done = True
     End Sub
     Private Sub CmdMayI_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdMayI.Click
-        ' MayITwice(0) counts the player's 'May I' calls in this round. The check runs before the
+        ' MayITwice(WH.WHP) counts the player's 'May I' calls in this round. The check runs before the
         ' increment, so the third attempt is refused.
-        If MayITwice(0) = 2 Then
+        If MayITwice(WH.WHP) = 2 Then
             MessageBox.Show(My.Settings.Pname & " you can only 'May I' twice in each round.", _
             "Please click on Pass.", MessageBoxButtons.OK, _
             MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             CmdMayI.Visible = False
             Return
         End If
-        MayITwice(0) += 1
+        MayITwice(WH.WHP) += 1
         PrintBotsLabel(WH.WHP, " said 'May I?' and is taking Stock and Discard card.")
         CmdPass.Visible = False
         CmdMayI.Visible = False
@@ -35,8 +35,8 @@ Partial Public Class Table
         Done = True
     End Sub
     Private Sub CmdStock_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdStock.Click
-        ' Turn(0) and CardTaken together stop a second stock draw in the same turn.
-        If Turn(0) AndAlso Not CardTaken Then
+        ' Turn(WH.WHP) and CardTaken together stop a second stock draw in the same turn.
+        If Turn(WH.WHP) AndAlso Not CardTaken Then
             CardTaken = True
             CmdStock.Visible = False
             CmdDiscard.Visible = False
@@ -46,7 +46,7 @@ Partial Public Class Table
             ' the label says.
             MayIfrom(WH.WHP)
             TakeDeckCard(WH.WHP)
-            If ContractMade(0) Then
+            If ContractMade(WH.WHP) Then
                 PrintBotsLabel(WH.WHP, _
                                 " lay Off cards if you can/wish.Right click card to discard.")
             Else
@@ -62,7 +62,7 @@ Partial Public Class Table
         CmdStock.Visible = False
         CardTaken = True
         TakeDiscardCard(WH.WHP)
-        If ContractMade(0) Then
+        If ContractMade(WH.WHP) Then
             PrintBotsLabel(WH.WHP, " lay off cards or right click card to discard.")
         Else
             PrintBotsLabel(WH.WHP, " make contract or right click card to discard.")
@@ -140,10 +140,10 @@ Partial Public Class Table
                     Points(i, ii) = 0
                 Next ii
             Next i
-            Points(0, My.Settings.Roundnumber) = My.Settings.TSP
-            Points(1, My.Settings.Roundnumber) = My.Settings.TSW
-            Points(2, My.Settings.Roundnumber) = My.Settings.TSN
-            Points(3, My.Settings.Roundnumber) = My.Settings.TSE
+            Points(WH.WHP, My.Settings.Roundnumber) = My.Settings.TSP
+            Points(WH.WHW, My.Settings.Roundnumber) = My.Settings.TSW
+            Points(WH.WHN, My.Settings.Roundnumber) = My.Settings.TSN
+            Points(WH.WHE, My.Settings.Roundnumber) = My.Settings.TSE
             GameStarted = True
             SetItUp()
             SetUpNewHand()
@@ -264,7 +264,7 @@ Partial Public Class Table
         If Not CardTaken Then
             PrintBotsLabel(WH.WHP, _
                            " click 'Take Discard' or 'Take Stock' button.")
-        ElseIf ContractMade(0) = False Then
+        ElseIf ContractMade(WH.WHP) = False Then
             PrintBotsLabel(WH.WHP, _
                            " click green labels below to Meld cards hand raised.Right click to discard.")
         Else

@@ -146,27 +146,27 @@ Partial Public Class Table
         ContractMade(Who) = True
     End Sub
     Private Sub GetAndDisplayNCH()
-        ' Counts are kept in the order player, West, North, East. GetCard_Click reads NCH(0) to find
+        ' Counts are kept in the order player, West, North, East. GetCard_Click reads NCH(WH.WHP) to find
         ' the last card.
         For i = 0 To 3
             NCH(i) = 0
         Next i
         For i = 1 To 108
-            If Cards(i).Pos = WH.WHP Then NCH(0) += 1
+            If Cards(i).Pos = WH.WHP Then NCH(WH.WHP) += 1
         Next
         For i = 1 To 108
-            If Cards(i).Pos = WH.WHW Then NCH(1) += 1
+            If Cards(i).Pos = WH.WHW Then NCH(WH.WHW) += 1
         Next
         For i = 1 To 108
-            If Cards(i).Pos = WH.WHN Then NCH(2) += 1
+            If Cards(i).Pos = WH.WHN Then NCH(WH.WHN) += 1
         Next
         For i = 1 To 108
-            If Cards(i).Pos = WH.WHE Then NCH(3) += 1
+            If Cards(i).Pos = WH.WHE Then NCH(WH.WHE) += 1
         Next
-        TSCardsHand.Text = "Cards Hand: " & NCH(0)
-        LblCardsW.Text = "Cards Hand: " & NCH(1)
-        LblHandN.Text = "Cards Hand: " & NCH(2)
-        LblHandE.Text = "Cards Hand: " & NCH(3)
+        TSCardsHand.Text = "Cards Hand: " & NCH(WH.WHP)
+        LblCardsW.Text = "Cards Hand: " & NCH(WH.WHW)
+        LblHandN.Text = "Cards Hand: " & NCH(WH.WHN)
+        LblHandE.Text = "Cards Hand: " & NCH(WH.WHE)
     End Sub
     Private Function CheckValiditySet() As Boolean
         Dim b As Boolean = False
@@ -230,11 +230,11 @@ Partial Public Class Table
         ' Rounds 1 to 3 need melds 7 and 8 for the contract. Later rounds also need meld 9.
         If My.Settings.Roundnumber < 4 Then
             If Melds(7).Made And Melds(8).Made Then
-                ContractMade(0) = True
+                ContractMade(WH.WHP) = True
             ElseIf (Melds(7).Made And Not Melds(8).Made) Or (Melds(8).Made And Not Melds(7).Made) Then
                 ' A half-made contract blocks the discard until Take Back is used. If no contract
                 ' meld is made, the discard goes ahead and ContractMade is left unchanged.
-                ContractMade(0) = False
+                ContractMade(WH.WHP) = False
                 MessageBox.Show(My.Settings.Pname & " you have an unfinished contract. Please click 'Take Back' button and try again. Afterwards click card to discard.", "Contract incomplete.", MessageBoxButtons.OK, MessageBoxIcon.Stop, MessageBoxDefaultButton.Button1)
                 CmdTakeBack.Visible = True
                 CmdTakeBack.BringToFront()
@@ -242,9 +242,9 @@ Partial Public Class Table
             End If
         Else
             If Melds(7).Made And Melds(8).Made And Melds(9).Made Then
-                ContractMade(0) = True
+                ContractMade(WH.WHP) = True
             ElseIf (Melds(7).Made And Not Melds(8).Made) Or (Melds(7).Made And Not Melds(9).Made) Or (Not Melds(8).Made And Melds(9).Made) Or (Not Melds(9).Made And Melds(7).Made) Or (Melds(8).Made And Not Melds(7).Made) Then
-                ContractMade(0) = False
+                ContractMade(WH.WHP) = False
                 MessageBox.Show(My.Settings.Pname & " you have an unfinished contract. Please click 'Take Back' and try again. Afterwards right click to Discard.", "Contract incomplete.", MessageBoxButtons.OK, MessageBoxIcon.Stop, MessageBoxDefaultButton.Button1)
                 CmdTakeBack.Visible = True
                 CmdTakeBack.BringToFront()
@@ -308,25 +308,25 @@ TheEnd:
         CmdTakeBack.Visible = False
         JustContracted = False
         Cards(Cd).Pos = WH.InDiscard
-        PBotsDiscarded(0) = False
+        PBotsDiscarded(WH.WHP) = False
         ' ContractMade is checked again after the discard.
         Select Case My.Settings.Roundnumber
             Case 1, 2, 3
                 If Melds(7).Made And Melds(8).Made Then ' Round 1 -3 Contract
-                    ContractMade(0) = True
+                    ContractMade(WH.WHP) = True
                     CmdTakeBack.Visible = False
                 End If
             Case 4, 5, 6, 7
                 If Melds(7).Made And Melds(8).Made And Melds(9).Made Then
-                    ContractMade(0) = True
+                    ContractMade(WH.WHP) = True
                     CmdTakeBack.Visible = False
                 End If
         End Select
         ' After a won hand or game, the turn is not passed and MainLoop is not entered.
         If GameWon = True Or HandWon = True Then Exit Sub
-        ' Turn(1) is the next seat. MainLoop goes on with the computer players.
-        Turn(1) = True
-        Turn(0) = False
+        ' Turn(WH.WHW) is the next seat. MainLoop goes on with the computer players.
+        Turn(WH.WHW) = True
+        Turn(WH.WHP) = False
         CardTaken = False
         SortHandAll(WH.WHP)
         GetAndDisplayNCH()
@@ -337,7 +337,7 @@ TheEnd:
                 ByVal e As System.Windows.Forms.MouseEventArgs)
         If GameStarted = False Then Exit Sub
         If HandWon = True Or GameWon = True Then Exit Sub
-        If Turn(0) = False Then Exit Sub
+        If Turn(WH.WHP) = False Then Exit Sub
         ' Every click enables the player's cards again, including cards that were disabled
         ' earlier.
         For i = 1 To 108
@@ -356,7 +356,7 @@ TheEnd:
         If CardTaken = False Then Exit Sub
         ' Before the contract is made, a click raises the card to the set selection row at Top
         ' 500. After the contract, clicks are for playing off.
-        If ContractMade(0) = False Then
+        If ContractMade(WH.WHP) = False Then
             Cds(H).Top = 500
             PMelding = True : PlayingOff = False
         Else
@@ -367,13 +367,13 @@ TheEnd:
             If e.Button = Windows.Forms.MouseButtons.Right Then
                 ' The last card can't be discarded. The penalty is two stock cards, and the turn
                 ' passes without a discard.
-                If NCH(0) = 1 Then
+                If NCH(WH.WHP) = 1 Then
                     MessageBox.Show(My.Settings.Pname & " you are trying to discard your last card which cannot be done. You must meld it. You are being given a 2 Stock cards.", "Try again", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
                     TakeTwoDeckCards(WH.WHP)
                     SortHandAll(WH.WHP)
                     GetAndDisplayNCH()
-                    Turn(0) = False
-                    Turn(1) = True
+                    Turn(WH.WHP) = False
+                    Turn(WH.WHW) = True
                     CardTaken = False
                     MainLoop()
                     Exit Sub

@@ -570,7 +570,7 @@ Partial Public Class Table
 
         If Who = WH.WHP Then
 
-            If ContractMade(0) = True Then
+            If ContractMade(WH.WHP) = True Then
 
                 Call PrintBotsLabel(WH.WHP, " lay off cards if you can/wish then discard a card.")
 

@@ -33,7 +33,7 @@ Partial Public Class Table
     ' Points must be recalculated before the status text reads them. Points is indexed by the
     ' 1-based round number, unlike the Select blocks below, which use round minus one.
     GetPoints(WH.WHP)
-    TSPointsHand.Text = "Points Hand: " & Points(0, My.Settings.Roundnumber)
+    TSPointsHand.Text = "Points Hand: " & Points(WH.WHP, My.Settings.Roundnumber)
     '============================
     'Go thru all meld lbls and make visible 
     For I = 1 To 12
@@ -98,10 +98,10 @@ Partial Public Class Table
         MeldLbl(8).Text = "Set-S"
         MeldLbl(7).BackColor = Color.LawnGreen
         MeldLbl(8).BackColor = Color.LawnGreen
-        ' Only South's tooltips depend on ContractMade(0): before the contract they prompt to
+        ' Only South's tooltips depend on ContractMade(WH.WHP): before the contract they prompt to
         ' meld, after it they prompt to lay off. West, North and East always get the lay-off text.
         ' The same pattern repeats in every round below.
-        If ContractMade(0) = False Then
+        If ContractMade(WH.WHP) = False Then
           ToolTip1.SetToolTip(MeldLbl(7), My.Settings.MsgMeldSet)
           ToolTip1.SetToolTip(MeldLbl(8), My.Settings.MsgMeldSet)
         Else
@@ -152,7 +152,7 @@ Partial Public Class Table
         MeldLbl(8).Text = "Set-S"
         Melds(7).MeldType = MeldTypes.Arun
         Melds(8).MeldType = MeldTypes.aSet
-        If ContractMade(0) = False Then
+        If ContractMade(WH.WHP) = False Then
           ToolTip1.SetToolTip(MeldLbl(7), My.Settings.MsgMeldRun)
           ToolTip1.SetToolTip(MeldLbl(8), My.Settings.MsgMeldSet)
         Else
@@ -194,7 +194,7 @@ Partial Public Class Table
         MeldLbl(8).BackColor = Color.LawnGreen
         MeldLbl(7).Text = "Run-S"
         MeldLbl(8).Text = "Run-S"
-        If ContractMade(0) = False Then
+        If ContractMade(WH.WHP) = False Then
           ToolTip1.SetToolTip(MeldLbl(7), My.Settings.MsgMeldRun)
           ToolTip1.SetToolTip(MeldLbl(8), My.Settings.MsgMeldRun)
         Else
@@ -249,7 +249,7 @@ Partial Public Class Table
         MeldLbl(7).Text = "Set-S"
         MeldLbl(8).Text = "Set-S"
         MeldLbl(9).Text = "Set-S"
-        If ContractMade(0) = False Then
+        If ContractMade(WH.WHP) = False Then
           ToolTip1.SetToolTip(MeldLbl(7), My.Settings.MsgMeldSet)
           ToolTip1.SetToolTip(MeldLbl(8), My.Settings.MsgMeldSet)
           ToolTip1.SetToolTip(MeldLbl(9), My.Settings.MsgMeldSet)
@@ -313,7 +313,7 @@ Partial Public Class Table
         Melds(7).MeldType = MeldTypes.Arun
         Melds(8).MeldType = MeldTypes.aSet
         Melds(9).MeldType = MeldTypes.aSet
-        If ContractMade(0) = False Then
+        If ContractMade(WH.WHP) = False Then
           ToolTip1.SetToolTip(MeldLbl(7), My.Settings.MsgMeldRun)
           ToolTip1.SetToolTip(MeldLbl(8), My.Settings.MsgMeldSet)
           ToolTip1.SetToolTip(MeldLbl(9), My.Settings.MsgMeldSet)
@@ -374,7 +374,7 @@ Partial Public Class Table
         Melds(7).MeldType = MeldTypes.Arun
         Melds(8).MeldType = MeldTypes.Arun
         Melds(9).MeldType = MeldTypes.aSet
-        If ContractMade(0) = False Then
+        If ContractMade(WH.WHP) = False Then
           ToolTip1.SetToolTip(MeldLbl(7), My.Settings.MsgMeldRun)
           ToolTip1.SetToolTip(MeldLbl(8), My.Settings.MsgMeldRun)
           ToolTip1.SetToolTip(MeldLbl(9), My.Settings.MsgMeldSet)
@@ -428,7 +428,7 @@ Partial Public Class Table
         MeldLbl(7).Text = "Run-S"
         MeldLbl(8).Text = "Run-S"
         MeldLbl(9).Text = "Run-S"
-        If ContractMade(0) = False Then
+        If ContractMade(WH.WHP) = False Then
           ToolTip1.SetToolTip(MeldLbl(7), "Click to Meld Run with 4 cards raised - after contract to lay off cards raised.")
           ToolTip1.SetToolTip(MeldLbl(8), "Click to Meld Run with 4 cards raised - after contract to lay off cards raised.")
           ToolTip1.SetToolTip(MeldLbl(9), "Click to Meld Run with 4 cards raised - after contract to lay off cards raised.")

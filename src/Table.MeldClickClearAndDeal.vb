@@ -62,14 +62,14 @@ Partial Public Class Table
         ' well.
         If My.Settings.Roundnumber < 4 Then
             If Melds(7).Made And Melds(8).Made Then
-                ContractMade(0) = True
+                ContractMade(WH.WHP) = True
                 ' JustContracted stops the player laying off until the next turn, as checked in
                 ' MeldLbl_Click.
                 JustContracted = True
             End If
         Else
             If Melds(7).Made And Melds(8).Made And Melds(9).Made Then
-                ContractMade(0) = True
+                ContractMade(WH.WHP) = True
                 JustContracted = True
             End If
         End If
@@ -78,7 +78,7 @@ Partial Public Class Table
     End Sub
 
     Private Sub MeldLbl_Click(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        If Turn(0) = False Then Exit Sub
+        If Turn(WH.WHP) = False Then Exit Sub
         Dim SelectedMeld As Short = 0
         ' Each meld label carries its meld number in Tag.
         SelectedMeld = CType(sender.Tag, Short)
@@ -87,24 +87,24 @@ Partial Public Class Table
         If My.Settings.Roundnumber < 4 Then
             If Melds(7).Made And Melds(8).Made Then
                 PlayingOff = True
-                ContractMade(0) = True
+                ContractMade(WH.WHP) = True
             Else
                 PlayingOff = False
-                ContractMade(0) = False
+                ContractMade(WH.WHP) = False
             End If
         End If
         If My.Settings.Roundnumber >= 4 Then
             If Melds(7).Made And Melds(8).Made And Melds(9).Made Then
                 PlayingOff = True
-                ContractMade(0) = True
+                ContractMade(WH.WHP) = True
             Else
                 PlayingOff = False
-                ContractMade(0) = False
+                ContractMade(WH.WHP) = False
             End If
         End If
 
         'Lay it down here
-        If PlayingOff = False And ContractMade(0) = False Then
+        If PlayingOff = False And ContractMade(WH.WHP) = False Then
             If CardTaken = False Then
                 MessageBox.Show(My.Settings.Pname & " you cannot Meld anything until you have taken a card.", "False Move", MessageBoxButtons.OK, MessageBoxIcon.Stop, MessageBoxDefaultButton.Button1)
                 Exit Sub
@@ -141,7 +141,7 @@ Partial Public Class Table
         End If
         ''Find suit, joker rank of suit to clear joker.
         If JustContracted Then MessageBox.Show(My.Settings.Pname & " you must wait for your next turn to lay off as you have just made contract.", "Right click card to discard.", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1) : Exit Sub
-        If Turn(0) AndAlso ContractMade(0) AndAlso CardTaken = True Then
+        If Turn(WH.WHP) AndAlso ContractMade(WH.WHP) AndAlso CardTaken = True Then
             Dim SuitJk As Suits = Suits.NoSuit
             Dim RankJk As Ranks = Ranks.NoRank
             Dim PosJoker As Integer = 0
@@ -195,7 +195,7 @@ Partial Public Class Table
                 End If
             End If
         End If
-        If ContractMade(0) AndAlso CardTaken AndAlso Turn(0) Then
+        If ContractMade(WH.WHP) AndAlso CardTaken AndAlso Turn(WH.WHP) Then
             If Melds(SelectedMeld).MeldType = MeldTypes.aSet Then
                 If PlayingOff Then
                     If LayEmOffSetP(SelectedMeld) Then Exit Sub

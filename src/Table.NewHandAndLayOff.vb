@@ -65,19 +65,19 @@ Partial Public Class Table
 
         ' The seat after the dealer plays first. Dealer 3 wraps round to seat 0.
         If My.Settings.Dealer = 0 Then
-            Turn(1) = True
+            Turn(WH.WHW) = True
             LblBots.Text = My.Settings.Pname & " is Dealer and " & My.Settings.Wname & " will play first."
             TSPlayingNow.Text = "Playing Now " & My.Settings.Wname
         ElseIf My.Settings.Dealer = 1 Then
-            Turn(2) = True
+            Turn(WH.WHN) = True
             LblBots.Text = My.Settings.Wname & " is Dealer and " & My.Settings.Nname & " will play first."
             TSPlayingNow.Text = "Playing Now " & My.Settings.Nname
         ElseIf My.Settings.Dealer = 2 Then
-            Turn(3) = True
+            Turn(WH.WHE) = True
             LblBots.Text = My.Settings.Nname & " is Dealer and " & My.Settings.Ename & " will play first."
             TSPlayingNow.Text = "Playing Now " & My.Settings.Ename
         ElseIf My.Settings.Dealer = 3 Then
-            Turn(0) = True
+            Turn(WH.WHP) = True
             LblBots.Text = My.Settings.Ename & " is Dealer and " & My.Settings.Pname & " will play first."
             TSPlayingNow.Text = "Playing Now  " & My.Settings.Pname
             ' This uses the same round rule as DealCards: rounds 1 and 4 sort by sets, all other

@@ -401,10 +401,10 @@ Partial Public Class Table
             My.Settings.Gamesaved = False
 
             For i As Byte = 1 To 7
-                Points(0, i) = 0
-                Points(1, i) = 0
-                Points(2, i) = 0
-                Points(3, i) = 0
+                Points(WH.WHP, i) = 0
+                Points(WH.WHW, i) = 0
+                Points(WH.WHN, i) = 0
+                Points(WH.WHE, i) = 0
             Next i
             ' Going back to round 0, with Gamesaved false, means the next session starts a new
             ' game.

@@ -70,12 +70,12 @@ Partial Public Class Table
         ' is cleared here if the contract is not yet met.
         If My.Settings.Roundnumber < 4 Then
             If Melds(7).Made = True And Melds(8).Made = True Then
-                ContractMade(0) = True
+                ContractMade(WH.WHP) = True
                 JustContracted = True
             End If
         Else
             If Melds(7).Made = True And Melds(8).Made = True And Melds(9).Made = True Then
-                ContractMade(0) = True
+                ContractMade(WH.WHP) = True
                 JustContracted = True
             End If
         End If

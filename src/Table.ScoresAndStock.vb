@@ -13,54 +13,54 @@ Partial Public Class Table
             Case 1
                 ' Points is indexed as (player, round). Rows 0 to 3 are P, W, N and E, and rounds
                 ' run 1 to 7, so column 0 is never read.
-                LblEscore1.Text = Points(3, My.Settings.Roundnumber)
-                LblPscore1.Text = Points(0, My.Settings.Roundnumber)
-                LblWscore1.Text = Points(1, My.Settings.Roundnumber)
-                LblNscore1.Text = Points(2, My.Settings.Roundnumber)
+                LblEscore1.Text = Points(WH.WHE, My.Settings.Roundnumber)
+                LblPscore1.Text = Points(WH.WHP, My.Settings.Roundnumber)
+                LblWscore1.Text = Points(WH.WHW, My.Settings.Roundnumber)
+                LblNscore1.Text = Points(WH.WHN, My.Settings.Roundnumber)
             Case 2
-                LblEscore2.Text = Points(3, My.Settings.Roundnumber)
-                LblPscore2.Text = Points(0, My.Settings.Roundnumber)
-                LblWscore2.Text = Points(1, My.Settings.Roundnumber)
-                LblNscore2.Text = Points(2, My.Settings.Roundnumber)
+                LblEscore2.Text = Points(WH.WHE, My.Settings.Roundnumber)
+                LblPscore2.Text = Points(WH.WHP, My.Settings.Roundnumber)
+                LblWscore2.Text = Points(WH.WHW, My.Settings.Roundnumber)
+                LblNscore2.Text = Points(WH.WHN, My.Settings.Roundnumber)
             Case 3
-                LblEscore3.Text = Points(3, My.Settings.Roundnumber)
-                LblPscore3.Text = Points(0, My.Settings.Roundnumber)
-                LblWscore3.Text = Points(1, My.Settings.Roundnumber)
-                LblNscore3.Text = Points(2, My.Settings.Roundnumber)
+                LblEscore3.Text = Points(WH.WHE, My.Settings.Roundnumber)
+                LblPscore3.Text = Points(WH.WHP, My.Settings.Roundnumber)
+                LblWscore3.Text = Points(WH.WHW, My.Settings.Roundnumber)
+                LblNscore3.Text = Points(WH.WHN, My.Settings.Roundnumber)
             Case 4
-                LblEscore4.Text = Points(3, My.Settings.Roundnumber)
-                LblPscore4.Text = Points(0, My.Settings.Roundnumber)
-                LblWscore4.Text = Points(1, My.Settings.Roundnumber)
-                LblNscore4.Text = Points(2, My.Settings.Roundnumber)
+                LblEscore4.Text = Points(WH.WHE, My.Settings.Roundnumber)
+                LblPscore4.Text = Points(WH.WHP, My.Settings.Roundnumber)
+                LblWscore4.Text = Points(WH.WHW, My.Settings.Roundnumber)
+                LblNscore4.Text = Points(WH.WHN, My.Settings.Roundnumber)
             Case 5
-                LblEscore5.Text = Points(3, My.Settings.Roundnumber)
-                LblPscore5.Text = Points(0, My.Settings.Roundnumber)
-                LblWscore5.Text = Points(1, My.Settings.Roundnumber)
-                LblNscore5.Text = Points(2, My.Settings.Roundnumber)
+                LblEscore5.Text = Points(WH.WHE, My.Settings.Roundnumber)
+                LblPscore5.Text = Points(WH.WHP, My.Settings.Roundnumber)
+                LblWscore5.Text = Points(WH.WHW, My.Settings.Roundnumber)
+                LblNscore5.Text = Points(WH.WHN, My.Settings.Roundnumber)
             Case 6
-                LblEscore6.Text = Points(3, My.Settings.Roundnumber)
-                LblPscore6.Text = Points(0, My.Settings.Roundnumber)
-                LblWscore6.Text = Points(1, My.Settings.Roundnumber)
-                LblNscore6.Text = Points(2, My.Settings.Roundnumber)
+                LblEscore6.Text = Points(WH.WHE, My.Settings.Roundnumber)
+                LblPscore6.Text = Points(WH.WHP, My.Settings.Roundnumber)
+                LblWscore6.Text = Points(WH.WHW, My.Settings.Roundnumber)
+                LblNscore6.Text = Points(WH.WHN, My.Settings.Roundnumber)
             Case 7
-                LblEscore7.Text = Points(3, My.Settings.Roundnumber)
-                LblPscore7.Text = Points(0, My.Settings.Roundnumber)
-                LblWscore7.Text = Points(1, My.Settings.Roundnumber)
-                LblNscore7.Text = Points(2, My.Settings.Roundnumber)
+                LblEscore7.Text = Points(WH.WHE, My.Settings.Roundnumber)
+                LblPscore7.Text = Points(WH.WHP, My.Settings.Roundnumber)
+                LblWscore7.Text = Points(WH.WHW, My.Settings.Roundnumber)
+                LblNscore7.Text = Points(WH.WHN, My.Settings.Roundnumber)
         End Select
 
         ' Totals are summed over all seven rounds each time, so rounds not yet played must hold 0.
-        LblPscoreTotal.Text = Points(0, 1) + Points(0, 2) + Points(0, 3) + Points(0, 4) + Points(0, 5) + Points(0, 6) + Points(0, 7)
-        LblWscoreTotal.Text = Points(1, 1) + Points(1, 2) + Points(1, 3) + Points(1, 4) + Points(1, 5) + Points(1, 6) + Points(1, 7)
-        LblNscoreTotal.Text = Points(2, 1) + Points(2, 2) + Points(2, 3) + Points(2, 4) + Points(2, 5) + Points(2, 6) + Points(2, 7)
-        LblEscoreTotal.Text = Points(3, 1) + Points(3, 2) + Points(3, 3) + Points(3, 4) + Points(3, 5) + Points(3, 6) + Points(3, 7)
+        LblPscoreTotal.Text = Points(WH.WHP, 1) + Points(WH.WHP, 2) + Points(WH.WHP, 3) + Points(WH.WHP, 4) + Points(WH.WHP, 5) + Points(WH.WHP, 6) + Points(WH.WHP, 7)
+        LblWscoreTotal.Text = Points(WH.WHW, 1) + Points(WH.WHW, 2) + Points(WH.WHW, 3) + Points(WH.WHW, 4) + Points(WH.WHW, 5) + Points(WH.WHW, 6) + Points(WH.WHW, 7)
+        LblNscoreTotal.Text = Points(WH.WHN, 1) + Points(WH.WHN, 2) + Points(WH.WHN, 3) + Points(WH.WHN, 4) + Points(WH.WHN, 5) + Points(WH.WHN, 6) + Points(WH.WHN, 7)
+        LblEscoreTotal.Text = Points(WH.WHE, 1) + Points(WH.WHE, 2) + Points(WH.WHE, 3) + Points(WH.WHE, 4) + Points(WH.WHE, 5) + Points(WH.WHE, 6) + Points(WH.WHE, 7)
 
         ' The totals are saved to settings so that the game-winner check and a later session can
         ' read them.
-        My.Settings.TSP = Points(0, 1) + Points(0, 2) + Points(0, 3) + Points(0, 4) + Points(0, 5) + Points(0, 6) + Points(0, 7)
-        My.Settings.TSW = Points(1, 1) + Points(1, 2) + Points(1, 3) + Points(1, 4) + Points(1, 5) + Points(1, 6) + Points(1, 7)
-        My.Settings.TSN = Points(2, 1) + Points(2, 2) + Points(2, 3) + Points(2, 4) + Points(2, 5) + Points(2, 6) + Points(2, 7)
-        My.Settings.TSE = Points(3, 1) + Points(3, 2) + Points(3, 3) + Points(3, 4) + Points(3, 5) + Points(3, 6) + Points(3, 7)
+        My.Settings.TSP = Points(WH.WHP, 1) + Points(WH.WHP, 2) + Points(WH.WHP, 3) + Points(WH.WHP, 4) + Points(WH.WHP, 5) + Points(WH.WHP, 6) + Points(WH.WHP, 7)
+        My.Settings.TSW = Points(WH.WHW, 1) + Points(WH.WHW, 2) + Points(WH.WHW, 3) + Points(WH.WHW, 4) + Points(WH.WHW, 5) + Points(WH.WHW, 6) + Points(WH.WHW, 7)
+        My.Settings.TSN = Points(WH.WHN, 1) + Points(WH.WHN, 2) + Points(WH.WHN, 3) + Points(WH.WHN, 4) + Points(WH.WHN, 5) + Points(WH.WHN, 6) + Points(WH.WHN, 7)
+        My.Settings.TSE = Points(WH.WHE, 1) + Points(WH.WHE, 2) + Points(WH.WHE, 3) + Points(WH.WHE, 4) + Points(WH.WHE, 5) + Points(WH.WHE, 6) + Points(WH.WHE, 7)
         My.Settings.Save()
         LblPpoints.Text = My.Settings.Pname & " " & My.Settings.TSP
         LblWpoints.Text = My.Settings.Wname & " " & My.Settings.TSW
@@ -151,7 +151,7 @@ Partial Public Class Table
 
                 ShowCardsEndGame()
                 ' No player went out, so the round ended only because the stock ran out twice.
-                If Replenished = 2 And NCH(0) > 0 And NCH(1) > 0 And NCH(2) > 0 And NCH(3) > 0 Then
+                If Replenished = 2 And NCH(WH.WHP) > 0 And NCH(WH.WHW) > 0 And NCH(WH.WHN) > 0 And NCH(WH.WHE) > 0 Then
                     LblWhoWon.Text = "No outright winner on this round. See above for details."
                 Else
                     LblWhoWon.Text = Winnername & " won this round. See above for details."
