@@ -4,7 +4,7 @@ Partial Public Class Table
     ''' <summary>
     ''' Moves ownership of the card at DisTaken to Who. DT only picks which control is animated.
     ''' </summary>
-    Private Sub MoveDiscardto(ByVal Who As VarsSetUpPublicSubFunction.WH, ByVal DT As Integer)
+    Private Sub MoveDiscardto(ByVal Who As WH, ByVal DT As Integer)
         Cards(DisTaken).Pos = Who
         If My.Settings.Animation Then
             ' Adds 50 ms to each step so the three hops can be followed. DelayMS goes back to
@@ -58,7 +58,7 @@ Partial Public Class Table
         SortHandAll(Who)
         DelayMS = My.Settings.Speed
     End Sub
-    Private Sub MoveToMelds(ByVal Who As VarsSetUpPublicSubFunction.WH, ByVal MI As VarsSetUpPublicSubFunction.MeldsNum, ByVal CI As Integer)
+    Private Sub MoveToMelds(ByVal Who As WH, ByVal MI As MeldsNum, ByVal CI As Integer)
         ' The face image is set before the animation check, so the card shows face up even when it
         ' is not animated.
         Cds(CI).Image = Cards(CI).Img
@@ -114,7 +114,7 @@ Partial Public Class Table
         If My.Settings.Sound Then PlayCardOther()
         DelayMS = My.Settings.Speed
     End Sub
-    Private Sub MakeContractSet(ByVal Who As VarsSetUpPublicSubFunction.WH, ByVal Meld As VarsSetUpPublicSubFunction.MeldsNum, ByVal Rk As VarsSetUpPublicSubFunction.Ranks)
+    Private Sub MakeContractSet(ByVal Who As WH, ByVal Meld As MeldsNum, ByVal Rk As Ranks)
         ' Only h(1) to h(3) are used, because c is raised before each store.
         Dim h(3) As Integer
         Dim c As Integer = 0
@@ -257,7 +257,7 @@ Partial Public Class Table
         JustContracted = False
         DiscardCardP(Card)
     End Sub
-    Private Function CheckIfCardMeldable(ByVal Who As VarsSetUpPublicSubFunction.WH, ByVal Card As VarsSetUpPublicSubFunction.Ranks) As Boolean
+    Private Function CheckIfCardMeldable(ByVal Who As WH, ByVal Card As Ranks) As Boolean
         Dim b As Boolean = False
         ' The search returns at the first match through TheEnd.
         For i = 1 To 104
@@ -346,12 +346,12 @@ TheEnd:
         Dim H As Integer = 0
         ' Each card control's Tag holds its index into Cards.
         H = sender.Tag
-        If Cards(H).Pos = VarsSetUpPublicSubFunction.WH.WHW Then Exit Sub
-        If Cards(H).Pos = VarsSetUpPublicSubFunction.WH.WHN Then Exit Sub
-        If Cards(H).Pos = VarsSetUpPublicSubFunction.WH.WHE Then Exit Sub
-        If Cards(H).Pos = VarsSetUpPublicSubFunction.WH.InDiscard Then Exit Sub
-        If Cards(H).Pos = VarsSetUpPublicSubFunction.WH.InStock Then Exit Sub
-        If Cards(H).Pos = VarsSetUpPublicSubFunction.WH.InMeld Then Exit Sub
+        If Cards(H).Pos = WH.WHW Then Exit Sub
+        If Cards(H).Pos = WH.WHN Then Exit Sub
+        If Cards(H).Pos = WH.WHE Then Exit Sub
+        If Cards(H).Pos = WH.InDiscard Then Exit Sub
+        If Cards(H).Pos = WH.InStock Then Exit Sub
+        If Cards(H).Pos = WH.InMeld Then Exit Sub
         ' The player must draw first, before any card can be picked.
         If CardTaken = False Then Exit Sub
         ' Before the contract is made, a click raises the card to the set selection row at Top
@@ -363,7 +363,7 @@ TheEnd:
             PlayingOff = True : PMelding = False
         End If
         GetAndDisplayNCH()
-        If Cards(H).Pos = VarsSetUpPublicSubFunction.WH.WHP And CardTaken = True Then
+        If Cards(H).Pos = WH.WHP And CardTaken = True Then
             If e.Button = Windows.Forms.MouseButtons.Right Then
                 ' The last card can't be discarded. The penalty is two stock cards, and the turn
                 ' passes without a discard.
@@ -383,7 +383,7 @@ TheEnd:
             End If
         End If
         ' Clicking a joker stores its index and shows the joker frame, where the choice is made.
-        If Cards(H).Rank = VarsSetUpPublicSubFunction.Ranks.Joker Then
+        If Cards(H).Rank = Ranks.Joker Then
             JokerIndex = H
             FramJoker.Visible = True
             FramJoker.BringToFront()

@@ -1,8 +1,3 @@
-Imports System
-Imports System.Windows.Forms
-Imports System.Media
-Imports California_Rummy.VarsSetUpPublicSubFunction
-
 Partial Public Class Table
     Inherits System.Windows.Forms.Form
 
@@ -563,7 +558,7 @@ Partial Public Class Table
 
     End Sub
 
-    Private Sub CardTakenAction(ByVal Who As VarsSetUpPublicSubFunction.WH)
+    Private Sub CardTakenAction(ByVal Who As WH)
 
         ' Once the hand or game is won, no prompt, meld, discard or turn change happens.
         If GameWon = True Or HandWon = True Then Exit Sub
@@ -671,7 +666,7 @@ Partial Public Class Table
 
     End Sub
 
-    Private Sub TakingDiscard(ByVal Who As VarsSetUpPublicSubFunction.WH)
+    Private Sub TakingDiscard(ByVal Who As WH)
 
         Call PrintBotsLabel(Who, " taking Discard card so not on offer.")
 
@@ -694,7 +689,7 @@ Partial Public Class Table
         ' comes before the GameWon check, so it also happens when the hand has just ended.
         For I = 1 To 12
 
-            If Melds(I).MeldType <> VarsSetUpPublicSubFunction.MeldTypes.Arun Then Continue For
+            If Melds(I).MeldType <> MeldTypes.Arun Then Continue For
 
             Dim cardno As Integer
             For cardno = 105 To 108
@@ -765,7 +760,7 @@ Partial Public Class Table
 
     End Sub
 
-    Private Sub TakeTwoDeckCards(ByVal Who As VarsSetUpPublicSubFunction.WH)
+    Private Sub TakeTwoDeckCards(ByVal Who As WH)
 
         Dim CardNo As Integer
 
@@ -794,16 +789,16 @@ Partial Public Class Table
 
     End Sub
 
-    Private Sub TakeMayI(ByVal Who As VarsSetUpPublicSubFunction.WH)
+    Private Sub TakeMayI(ByVal Who As WH)
 
         Select Case Who
-            Case VarsSetUpPublicSubFunction.WH.WHW
+            Case WH.WHW
                 Call PrintBotsLabel(WH.WHW, " says May I? taking Discard and 2 Stock cards.")
-            Case VarsSetUpPublicSubFunction.WH.WHN
+            Case WH.WHN
                 Call PrintBotsLabel(WH.WHN, " says May I? taking Discard and 2 Stock cards.")
-            Case VarsSetUpPublicSubFunction.WH.WHE
+            Case WH.WHE
                 Call PrintBotsLabel(WH.WHE, " says May I? taking Discard and 2 Stock cards.")
-            Case VarsSetUpPublicSubFunction.WH.WHP
+            Case WH.WHP
                 Call PrintBotsLabel(WH.WHP, " says May I? taking Discard and 2 Stock cards.")
         End Select
 
@@ -811,15 +806,15 @@ Partial Public Class Table
         ' PlaySecondFemale.
         If Who = WH.WHW Then
 
-            Call VarsSetUpPublicSubFunction.PlayMale()
+            Call PlayMale()
 
         ElseIf Who = WH.WHN Then
 
-            Call VarsSetUpPublicSubFunction.PlayFirstFemale()
+            Call PlayFirstFemale()
 
         Else
 
-            Call VarsSetUpPublicSubFunction.PlaySecondFemale()
+            Call PlaySecondFemale()
 
         End If
 
@@ -842,7 +837,7 @@ Partial Public Class Table
     ''' True when the hand holds a card of the same rank and suit as DCard(NCD). Only card numbers 1
     ''' to 104 are scanned.
     ''' </summary>
-    Private Function OneSameDiscardCheck(ByVal Who As VarsSetUpPublicSubFunction.WH) As Boolean
+    Private Function OneSameDiscardCheck(ByVal Who As WH) As Boolean
 
         Dim I As Integer
 
@@ -866,7 +861,7 @@ Partial Public Class Table
 
     End Function
 
-    Private Function CardinHandCheck(ByVal Who As VarsSetUpPublicSubFunction.WH, ByVal Rnk As Ranks, ByVal St As Suits) As Boolean
+    Private Function CardinHandCheck(ByVal Who As WH, ByVal Rnk As Ranks, ByVal St As Suits) As Boolean
 
         Dim I As Integer
 
@@ -934,7 +929,7 @@ Partial Public Class Table
 
     End Function
 
-    Private Function WantDiscardRun2Check(ByVal Who As VarsSetUpPublicSubFunction.WH) As Boolean
+    Private Function WantDiscardRun2Check(ByVal Who As WH) As Boolean
         'all a discarded card must make is that you have two cards one either side
         'which when combined with the disacard card make a run.
 
@@ -1042,7 +1037,7 @@ Partial Public Class Table
 
     End Function
 
-    Private Function WantDCRunCheck(ByVal Who As VarsSetUpPublicSubFunction.WH) As Boolean
+    Private Function WantDCRunCheck(ByVal Who As WH) As Boolean
 
         Dim J As Integer
 

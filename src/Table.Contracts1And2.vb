@@ -1,6 +1,3 @@
-Imports System.Drawing.Drawing2D
-Imports System.Xml.Serialization
-
 Partial Public Class Table
     Inherits System.Windows.Forms.Form
 

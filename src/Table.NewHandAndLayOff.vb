@@ -1,6 +1,3 @@
-Imports Microsoft.Win32
-
-
 Partial Public Class Table
     Inherits System.Windows.Forms.Form
 

@@ -78,8 +78,8 @@ Partial Public Class Table
     ''' <summary>
     ''' Until assigned, these hold whichever enum member has the value 0.
     ''' </summary>
-    Dim JokerVal As VarsSetUpPublicSubFunction.Ranks
-    Dim JokerSuit As VarsSetUpPublicSubFunction.Suits
+    Dim JokerVal As Ranks
+    Dim JokerSuit As Suits
     Dim JokerIndex As Integer
     ''' <summary>
     ''' Thirteen entries, indexes 0 to 12.
