@@ -472,21 +472,20 @@ Partial Public Class Table
     ''' </summary>
     Private Sub ShowCardsEndGame()
 
-        Dim dy As Integer = 44
-        Dim N1y As Integer = 156
-        Dim Wy As Integer = 0
-        Dim Ey As Integer = 320
-        Dim Sy As Integer = 95
+        Dim RowY As Integer = 44
+        Dim NorthX As Integer = 156
+        Dim WestX As Integer = 0
+        Dim EastX As Integer = 320
 
         Dim i As Integer
 
         For i = 1 To 108
             If Cards(i).Pos = WH.WHW Then
                 Cds(i).Image = Cards(i).Img
-                Cds(i).Location = New Point(Wy, dy)
+                Cds(i).Location = New Point(WestX, RowY)
                 ' Each later card is drawn over the one before, so the fan overlaps left to right.
                 Cds(i).BringToFront()
-                Wy = Wy + 12
+                WestX = WestX + 12
             End If
 
         Next i
@@ -494,18 +493,18 @@ Partial Public Class Table
         For i = 1 To 108
             If Cards(i).Pos = WH.WHN Then
                 Cds(i).Image = Cards(i).Img
-                Cds(i).Location = New Point(N1y, dy)
+                Cds(i).Location = New Point(NorthX, RowY)
                 Cds(i).BringToFront()
-                N1y = N1y + 10
+                NorthX = NorthX + 10
             End If
         Next i
 
         For i = 1 To 108
             If Cards(i).Pos = WH.WHE Then
                 Cds(i).Image = Cards(i).Img
-                Cds(i).Location = New Point(Ey, dy)
+                Cds(i).Location = New Point(EastX, RowY)
                 Cds(i).BringToFront()
-                Ey = Ey + 12
+                EastX = EastX + 12
             End If
         Next i
 
@@ -516,8 +515,7 @@ Partial Public Class Table
     ''' only P's total is shown in the status bar.
     ''' </summary>
     Private Sub GetPoints(ByVal Who As WH)
-        ' Cast to WH, values 0 to 3 cover all four seats, so every hand is sorted before points
-        ' are counted.
+        ' Values 0 to 3 cover all four seats, so every hand is sorted before points are counted.
         For i As Integer = 0 To 3
             Call SortHandAll(i)
         Next i
