@@ -88,8 +88,8 @@ Partial Public Class Table
 
         Dim GotIt As Boolean = False
         Dim Jokers As Integer
-        Dim RankS As Ranks = Ranks.NoRank
-        Dim RankF As Ranks = Ranks.NoRank
+        Dim SecondRank As Ranks = Ranks.NoRank
+        Dim FirstRank As Ranks = Ranks.NoRank
         ' ArrangeMeldNumbers runs before WhichMeld1 and WhichMeld2 are read when the contract is
         ' laid down.
         ArrangeMeldNumbers(Who)
@@ -103,12 +103,12 @@ Partial Public Class Table
             ' Natural sets are tried first, so jokers are used only when no joker-free contract
             ' was found.
             ClearInSetInRun(Who)
-            RankF = Get3SameCheck(Who)
-            If RankF <> Ranks.NoRank Then
-                RankS = Get3SameCheck(Who)
+            FirstRank = Get3SameCheck(Who)
+            If FirstRank <> Ranks.NoRank Then
+                SecondRank = Get3SameCheck(Who)
             End If
-            If RankF <> Ranks.NoRank And RankS <> Ranks.NoRank Then
-                If FinalCheckSets(RankF, Who) And FinalCheckSets(RankS, Who) Then
+            If FirstRank <> Ranks.NoRank And SecondRank <> Ranks.NoRank Then
+                If FinalCheckSets(FirstRank, Who) And FinalCheckSets(SecondRank, Who) Then
                     GotIt = True
                 End If
             End If
@@ -122,16 +122,16 @@ Partial Public Class Table
             ' block cards in the next one. Two sets each filled with a joker need at least two
             ' jokers.
             ClearInSetInRun(Who)
-            RankF = Ranks.NoRank
-            RankS = Ranks.NoRank
-            RankF = Get2SameCheckWithJoker(Who)
-            If RankF <> Ranks.NoRank Then
-                RankS = Get2SameCheckWithJoker(Who)
+            FirstRank = Ranks.NoRank
+            SecondRank = Ranks.NoRank
+            FirstRank = Get2SameCheckWithJoker(Who)
+            If FirstRank <> Ranks.NoRank Then
+                SecondRank = Get2SameCheckWithJoker(Who)
             End If
         End If
 
-        If RankF <> Ranks.NoRank And RankS <> Ranks.NoRank Then
-            If FinalCheckSets(RankF, Who) And FinalCheckSets(RankS, Who) Then
+        If FirstRank <> Ranks.NoRank And SecondRank <> Ranks.NoRank Then
+            If FinalCheckSets(FirstRank, Who) And FinalCheckSets(SecondRank, Who) Then
                 GotIt = True
             End If
         End If
@@ -143,15 +143,15 @@ Partial Public Class Table
             ' One natural set plus a pair filled with a joker. This is tried after the two-joker
             ' attempt.
             ClearInSetInRun(Who)
-            RankF = Ranks.NoRank
-            RankS = Ranks.NoRank
-            RankF = Get3SameCheck(Who)
-            If RankF > Ranks.NoRank Then
-                RankS = Get2SameCheckWithJoker(Who)
+            FirstRank = Ranks.NoRank
+            SecondRank = Ranks.NoRank
+            FirstRank = Get3SameCheck(Who)
+            If FirstRank > Ranks.NoRank Then
+                SecondRank = Get2SameCheckWithJoker(Who)
             End If
 
-            If RankF > Ranks.NoRank And RankS > Ranks.NoRank Then
-                If FinalCheckSets(RankF, Who) And FinalCheckSets(RankS, Who) Then
+            If FirstRank > Ranks.NoRank And SecondRank > Ranks.NoRank Then
+                If FinalCheckSets(FirstRank, Who) And FinalCheckSets(SecondRank, Who) Then
                     GotIt = True
                 End If
             End If
@@ -160,8 +160,8 @@ Partial Public Class Table
         ' Nothing leaves the hand until both sets have passed FinalCheckSets.
         If GotIt Then
             PrintBotsLabel(Who, " making Contract number 1 of 2 Sets.")
-            MakeContractSet(Who, WhichMeld1, RankF)
-            MakeContractSet(Who, WhichMeld2, RankS)
+            MakeContractSet(Who, WhichMeld1, FirstRank)
+            MakeContractSet(Who, WhichMeld2, SecondRank)
             JustContracted = True
         End If
 
@@ -395,7 +395,7 @@ Partial Public Class Table
         Dim GotIt As Boolean = False
         Dim Jokers As Integer
         Dim LowJ As Integer
-        Dim RankF As Ranks = Ranks.NoRank
+        Dim FirstRank As Ranks = Ranks.NoRank
         Dim F As Suits
         Dim G As Suits
         Dim H As Suits
@@ -409,9 +409,9 @@ Partial Public Class Table
             ClearInSetInRun(Who)
             GetCheckTheRun(Who, 1)
             If HasRun(Who, 1) Then
-                RankF = Get3SameCheck(Who)
+                FirstRank = Get3SameCheck(Who)
             End If
-            If HasRun(Who, 1) And RankF <> Ranks.NoRank Then
+            If HasRun(Who, 1) And FirstRank <> Ranks.NoRank Then
                 GotIt = True
             End If
         End If
@@ -422,9 +422,9 @@ Partial Public Class Table
             ClearInSetInRun(Who)
             GetCheckTheRun(Who, 1)
             If HasRun(Who, 1) Then
-                RankF = Get2SameCheckWithJoker(Who)
+                FirstRank = Get2SameCheckWithJoker(Who)
             End If
-            If HasRun(Who, 1) And RankF <> Ranks.NoRank Then
+            If HasRun(Who, 1) And FirstRank <> Ranks.NoRank Then
                 GotIt = True
             End If
         End If
@@ -435,14 +435,14 @@ Partial Public Class Table
             ' These later run attempts are skipped once any earlier attempt found run 1, even if
             ' that attempt found no set.
             ClearInSetInRun(Who)
-            RankF = Ranks.NoRank
+            FirstRank = Ranks.NoRank
             GetCheckRunOfThreeJoker(Who, 1)
             If HasRun(Who, 1) Then
                 If HasRun(Who, 1) Then
-                    RankF = Get3SameCheck(Who)
+                    FirstRank = Get3SameCheck(Who)
                 End If
             End If
-            If HasRun(Who, 1) And RankF <> Ranks.NoRank Then
+            If HasRun(Who, 1) And FirstRank <> Ranks.NoRank Then
                 GotIt = True
             End If
         End If
@@ -451,7 +451,7 @@ Partial Public Class Table
         '/////////////////////////////////////////////////////////////////////////////
         If Not HasRun(Who, 1) And Not GotIt And Jokers >= 1 Then
             ClearInSetInRun(Who)
-            RankF = Ranks.NoRank
+            FirstRank = Ranks.NoRank
             F = Suits.NoSuit
             G = Suits.Diamonds
             Do
@@ -459,10 +459,10 @@ Partial Public Class Table
                 G += 1
             Loop Until G > 7
             If HasRun(Who, 1) Then
-                RankF = Get3SameCheck(Who)
+                FirstRank = Get3SameCheck(Who)
             End If
 
-            If HasRun(Who, 1) And RankF > Ranks.NoRank Then
+            If HasRun(Who, 1) And FirstRank > Ranks.NoRank Then
                 GotIt = True
             End If
         End If
@@ -472,7 +472,7 @@ Partial Public Class Table
         '/////////////////////////////////////////////////////////////////////////////
         If Not HasRun(Who, 1) And Not GotIt And Jokers >= 2 Then
             ClearInSetInRun(Who)
-            RankF = Ranks.NoRank
+            FirstRank = Ranks.NoRank
             H = Suits.NoSuit
             H = Suits.Diamonds
             Do
@@ -481,10 +481,10 @@ Partial Public Class Table
             Loop Until H > 7
 
             If HasRun(Who, 1) Then
-                RankF = Get2SameCheckWithJoker(Who)
+                FirstRank = Get2SameCheckWithJoker(Who)
             End If
 
-            If HasRun(Who, 1) And RankF <> Ranks.NoRank Then
+            If HasRun(Who, 1) And FirstRank <> Ranks.NoRank Then
                 GotIt = True
             End If
         End If
@@ -500,10 +500,10 @@ Partial Public Class Table
         ' WhichMeld1 and the set to WhichMeld2.
         If GotIt Then
             If FinalCheckRuns(Who, 1) Then
-                If FinalCheckSets(RankF, Who) Then
+                If FinalCheckSets(FirstRank, Who) Then
                     PrintBotsLabel(Who, " is going to make Contract number 2 of 1 Run and and 1 set .")
                     MakeContractRun(Who, WhichMeld1, 1)
-                    MakeContractSet(Who, WhichMeld2, RankF)
+                    MakeContractSet(Who, WhichMeld2, FirstRank)
                     JustContracted = True
                 End If
             End If

@@ -118,8 +118,8 @@ Partial Public Class Table
                             ' LCardP.
                             MakeTheMeldSetP(SelectedMeld, FCardP, SCardP, TCardP)
                             ' Take Back appears only after a new contract meld is laid down.
-                            cmdTakeBack.Visible = True
-                            cmdTakeBack.BringToFront()
+                            CmdTakeBack.Visible = True
+                            CmdTakeBack.BringToFront()
                             Exit Sub
                         End If
                     End If
@@ -131,8 +131,8 @@ Partial Public Class Table
                     If Melds(SelectedMeld).Made = False Then
                         If CheckValidityRun() Then
                             MakeTheMeldRun4P(SelectedMeld, FCardP, SCardP, TCardP, LCardP)
-                            cmdTakeBack.Visible = True
-                            cmdTakeBack.BringToFront()
+                            CmdTakeBack.Visible = True
+                            CmdTakeBack.BringToFront()
                             Exit Sub
                         End If
                     End If
@@ -273,10 +273,10 @@ Partial Public Class Table
             ReDim Preserve Cards(IX).InMeld(12)
             Cards(IX).Pos = WH.NoWhere
         Next
-        cmdPass.Visible = False
-        cmdMayI.Visible = False
-        cmdDiscard.Visible = False
-        cmdStock.Visible = False
+        CmdPass.Visible = False
+        CmdMayI.Visible = False
+        CmdDiscard.Visible = False
+        CmdStock.Visible = False
         For IX = 0 To 3
             MayITwice(IX) = 0
             NCH(IX) = 0

@@ -4,15 +4,15 @@ Partial Public Class Table
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Lays Fcard, Scard and Tcard into meld MN one at a time as a set for the contract. Each card
+    ''' Lays Fd, Sd and Td into meld MN one at a time as a set for the contract. Each card
     ''' is flagged, announced, counted, moved, and then meld and hand are re-sorted, so the hand is
     ''' in order before the next card goes.
     ''' </summary>
-    Private Sub MakeTheMeldSetP(ByVal MN As Integer, ByVal Fcard As Integer, ByVal Scard As Integer, ByVal Tcard As Integer)
+    Private Sub MakeTheMeldSetP(ByVal MN As Integer, ByVal Fd As Integer, ByVal Sd As Integer, ByVal Td As Integer)
         'first make this the meld rank
         ' next - you must move the first card here
 
-        Melds(MN).Rank = Cards(Fcard).Rank
+        Melds(MN).Rank = Cards(Fd).Rank
         Melds(MN).Started = True
 
 
@@ -21,40 +21,40 @@ Partial Public Class Table
 
         PauseIt()
 
-        Cards(Fcard).Pos = WH.InMeld
-        Cards(Fcard).inSet = True
-        Cards(Fcard).InMeld(MN) = True
-        PrintBotsLabel(WH.WHP, " Melding " & Cards(Fcard).DisplayName)
+        Cards(Fd).Pos = WH.InMeld
+        Cards(Fd).inSet = True
+        Cards(Fd).InMeld(MN) = True
+        PrintBotsLabel(WH.WHP, " Melding " & Cards(Fd).DisplayName)
 
         PauseIt()
         Melds(MN).NCM += 1
 
-        MoveToMelds(WH.WHP, MN, Fcard)
+        MoveToMelds(WH.WHP, MN, Fd)
         SortMeldsSet(MN)
 
         SortHandAll(WH.WHP)
 
-        Cards(Scard).Pos = WH.InMeld
-        Cards(Scard).InMeld(MN) = True
-        Cards(Scard).inSet = True
-        PrintBotsLabel(WH.WHP, " Melding " & Cards(Scard).DisplayName)
+        Cards(Sd).Pos = WH.InMeld
+        Cards(Sd).InMeld(MN) = True
+        Cards(Sd).inSet = True
+        PrintBotsLabel(WH.WHP, " Melding " & Cards(Sd).DisplayName)
         PauseIt()
         Melds(MN).NCM += 1
 
-        MoveToMelds(WH.WHP, MN, Scard)
+        MoveToMelds(WH.WHP, MN, Sd)
         SortMeldsSet(MN)
 
         SortHandAll(WH.WHP)
 
-        Cards(Tcard).Pos = WH.InMeld
-        Cards(Tcard).InMeld(MN) = True
-        Cards(Tcard).inSet = True
-        PrintBotsLabel(WH.WHP, " Melding " & Cards(Tcard).DisplayName)
+        Cards(Td).Pos = WH.InMeld
+        Cards(Td).InMeld(MN) = True
+        Cards(Td).inSet = True
+        PrintBotsLabel(WH.WHP, " Melding " & Cards(Td).DisplayName)
 
         PauseIt()
         Melds(MN).NCM += 1
 
-        MoveToMelds(WH.WHP, MN, Tcard)
+        MoveToMelds(WH.WHP, MN, Td)
         SortMeldsSet(MN)
 
         SortHandAll(WH.WHP)
