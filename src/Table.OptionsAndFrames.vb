@@ -37,7 +37,7 @@ Partial Public Class Table
     End Sub
     Private Sub MakingCards()
         Dim Pos As Double = 0
-        Dim PostY As Integer = 500
+        Dim PosY As Integer = 500
         For I As Int16 = 1 To 108
             Card = New PictureBox
             Card.Image = Cards(I).Img
@@ -55,7 +55,7 @@ Partial Public Class Table
             AddHandler Card.Click, AddressOf GetCard_Click
             Cds(I) = Card
             Cards(I).Pos = WH.InStock
-            Cds(I).Location = New Point(CInt(Pos), PostY)
+            Cds(I).Location = New Point(CInt(Pos), PosY)
             Cds(I).Visible = True
             ' Each card is brought to the front as it is placed, so the highest index ends on top
             ' of the stack.
@@ -64,7 +64,7 @@ Partial Public Class Table
             ' CInt(107 * 6.3) = 674 and Y = 500 - 107 * 4 = 72, so the deck fans diagonally up and
             ' right.
             Pos += 6.3
-            PostY -= 4
+            PosY -= 4
         Next I
         PlayShuffle()
     End Sub
