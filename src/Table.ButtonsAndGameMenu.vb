@@ -14,8 +14,8 @@ Partial Public Class Table
         Done = True
     End Sub
     Private Sub CmdMayI_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdMayI.Click
-        ' MayITwice(WH.WHP) counts the player's 'May I' calls in this round. The check runs before the
-        ' increment, so the third attempt is refused.
+        ' MayITwice(WH.WHP) counts the player's 'May I' calls in this round. The check runs before
+        ' the increment, so the third attempt is refused.
         If MayITwice(WH.WHP) = 2 Then
             MessageBox.Show(My.Settings.Pname & " you can only 'May I' twice in each round.", _
             "Please click on Pass.", MessageBoxButtons.OK, _

@@ -146,8 +146,8 @@ Partial Public Class Table
         ContractMade(Who) = True
     End Sub
     Private Sub GetAndDisplayNCH()
-        ' Counts are kept in the order player, West, North, East. GetCard_Click reads NCH(WH.WHP) to find
-        ' the last card.
+        ' Counts are kept in the order player, West, North, East. GetCard_Click reads NCH(WH.WHP) to
+        ' find the last card.
         For i = 0 To 3
             NCH(i) = 0
         Next i
