@@ -320,7 +320,6 @@ Partial Public Class Table
             ' chance, and the loop keeps trying until it hits a card still in the stock.
             Card = Int(Rnd() * 108) + 1
 
-            If Card = 0 Then Continue Do
             If Cards(Card).Pos = WH.InStock Then
                 ASCard = Card
                 HoldCard = True
